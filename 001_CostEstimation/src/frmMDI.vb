@@ -73,4 +73,8 @@ Public Class frmMDI
     Private Sub mnuAssignUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAssignUser.Click
         OpenForm(New frmAssignUser)
     End Sub
+
+    Private Sub mnuProjects_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuProjects.Click
+        OpenForm(New frmProjects)
+    End Sub
 End Class

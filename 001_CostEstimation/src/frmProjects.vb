@@ -106,12 +106,12 @@ Public Class frmProjects
         Dim flag As Boolean = IsNumeric(e.Value)
         If flag Then e.CellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
-        ' Or evaluates all four lookups, so the grid must contain all four columns or Columns(...)
-        ' returns Nothing and this throws; SELECT * is expected to supply them.
-        flag = dgvProjectList.Columns("WRK_HOUR").Index = e.ColumnIndex Or _
-               dgvProjectList.Columns("AMOUNT").Index = e.ColumnIndex Or _
-               dgvProjectList.Columns("EST_WRK_HOUR").Index = e.ColumnIndex Or _
-               Me.dgvProjectList.Columns("EST_AMOUNT").Index = e.ColumnIndex
+        ' The column is told by its own name: while a new DataSource replaces the columns, the grid
+        ' formats cells after some of these four are already gone.
+        flag = dgvProjectList.Columns(e.ColumnIndex).Name = "WRK_HOUR" Or _
+               dgvProjectList.Columns(e.ColumnIndex).Name = "AMOUNT" Or _
+               dgvProjectList.Columns(e.ColumnIndex).Name = "EST_WRK_HOUR" Or _
+               Me.dgvProjectList.Columns(e.ColumnIndex).Name = "EST_AMOUNT"
         ' This format leaves zero blank and shows 1234567 as "1,234,567". It only affects values
         ' that are numbers, not text cells.
         If flag Then e.CellStyle.Format = "#,###"
