@@ -77,4 +77,8 @@ Public Class frmMDI
     Private Sub mnuProjects_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuProjects.Click
         OpenForm(New frmProjects)
     End Sub
+
+    Private Sub mnuChangeCondition_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuChangeCondition.Click
+        OpenForm(New frmChangeCondition)
+    End Sub
 End Class
