@@ -604,7 +604,7 @@ Public Class frmFind
 
             ' The layout follows the estimated check box as it is at click time.
             If chkFindEstimatedProj.Checked Then
-                rpt.FileName = "D:\SymeLor\Luan van\SourceCode\CostEstimation\CostEstimation\RPT\rptEstimatedProject.rpt"
+                rpt = New rptEstimatedProject()
             Else
                 rpt.FileName = "D:\SymeLor\Luan van\SourceCode\CostEstimation\CostEstimation\RPT\rptProject.rpt"
             End If

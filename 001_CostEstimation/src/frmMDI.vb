@@ -73,4 +73,14 @@ Public Class frmMDI
     Private Sub mnuAssignUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAssignUser.Click
         OpenForm(New frmAssignUser)
     End Sub
+
+    Private Sub mnuFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFind.Click
+        OpenForm(New frmFind)
+    End Sub
+
+    Private Sub mnuReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuReport.Click
+        ' frmFind enables Report only while blnReport is True, and clears it when it closes.
+        blnReport = True
+        If Not OpenForm(New frmFind) Then blnReport = False
+    End Sub
 End Class
