@@ -377,6 +377,13 @@ Public Class frmFind
     End Function
 
     Private Sub cmdFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFind.Click
+        ' Mono's NumericUpDown misses a one-key edit made after it set its own text (the box shows
+        ' the digit, Value keeps the old number); two text changes make it read the box again.
+        For Each n As NumericUpDown In GroupBox1.Controls.OfType(Of NumericUpDown)()
+            Dim t As String = n.Text
+            n.Text = ""
+            n.Text = t
+        Next
         ' The query is built only after validation passes, so every From value in a ticked group
         ' is at most its To value.
         If Not IsValidEntry() Then Exit Sub
