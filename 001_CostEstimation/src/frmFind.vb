@@ -377,6 +377,13 @@ Public Class frmFind
     End Function
 
     Private Sub cmdFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFind.Click
+        ' Mono's NumericUpDown misses a one-key edit made after it set its own text (the box shows
+        ' the digit, Value keeps the old number); two text changes make it read the box again.
+        For Each n As NumericUpDown In GroupBox1.Controls.OfType(Of NumericUpDown)()
+            Dim t As String = n.Text
+            n.Text = ""
+            n.Text = t
+        Next
         ' The query is built only after validation passes, so every From value in a ticked group
         ' is at most its To value.
         If Not IsValidEntry() Then Exit Sub
@@ -604,7 +611,7 @@ Public Class frmFind
 
             ' The layout follows the estimated check box as it is at click time.
             If chkFindEstimatedProj.Checked Then
-                rpt.FileName = "D:\SymeLor\Luan van\SourceCode\CostEstimation\CostEstimation\RPT\rptEstimatedProject.rpt"
+                rpt = New rptEstimatedProject()
             Else
                 rpt.FileName = "D:\SymeLor\Luan van\SourceCode\CostEstimation\CostEstimation\RPT\rptProject.rpt"
             End If
