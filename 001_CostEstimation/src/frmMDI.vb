@@ -73,4 +73,12 @@ Public Class frmMDI
     Private Sub mnuAssignUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAssignUser.Click
         OpenForm(New frmAssignUser)
     End Sub
+
+    Private Sub mnuFunction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFunction.Click
+        OpenForm(New frmFunction)
+    End Sub
+
+    Private Sub mnuUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUser.Click
+        OpenForm(New frmUser)
+    End Sub
 End Class
