@@ -25,6 +25,8 @@ Public Class frmUser
         If ds.Tables(0).Rows.Count > 0 Then
             dgvUserList.DataSource = ds.Tables(0)
             lblRowCount.Text = ds.Tables(0).Rows.Count
+        Else
+            lblRowCount.Text = "0"
         End If
         vFind = False
     End Sub
