@@ -91,4 +91,12 @@ Public Class frmMDI
         blnReport = True
         If Not OpenForm(New frmFind) Then blnReport = False
     End Sub
+
+    Private Sub mnuFunction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFunction.Click
+        OpenForm(New frmFunction)
+    End Sub
+
+    Private Sub mnuUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUser.Click
+        OpenForm(New frmUser)
+    End Sub
 End Class
