@@ -442,6 +442,7 @@ Namespace DevExpress.XtraEditors
         Public Sub New()
             mProperties = New DateEditProperties(Me)
             Format = DateTimePickerFormat.Short
+            CustomFormat = " "
         End Sub
 
         Public ReadOnly Property Properties() As DateEditProperties
@@ -485,6 +486,8 @@ Namespace DevExpress.XtraEditors
             mSetting = True
             Try
                 mHasValue = d.HasValue
+                ' With no date the box shows blank (the custom format " ").
+                Format = If(d.HasValue, DateTimePickerFormat.Short, DateTimePickerFormat.Custom)
                 If d.HasValue Then
                     Dim day As Date = d.Value.Date
                     If day < MinDate Then day = MinDate.Date
@@ -503,6 +506,7 @@ Namespace DevExpress.XtraEditors
             If Not mSetting Then
                 ' The user picked a date.
                 mHasValue = True
+                Format = DateTimePickerFormat.Short
                 RaiseEvent EditValueChanged(Me, e)
             End If
         End Sub
