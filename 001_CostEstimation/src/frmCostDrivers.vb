@@ -162,7 +162,7 @@ ExitFunction:
         Dim str_sql As String = ""
 
         For iRecord As Integer = 0 To dgvCostDriver.RowCount - 1
-            str_sql = String.Format("UPDATE Cost_drivers SET driver_weight = {0} WHERE driver_id = '{1}'", CDbl(dgvCostDriver.Item("DRIVER_WEIGHT", iRecord).Value), Convert.ToString(dgvCostDriver.Item("driver_id", iRecord).Value).Replace("'", "''"))
+            str_sql = String.Format("UPDATE Cost_drivers SET driver_weight = {0} WHERE driver_id = '{1}'", CDbl(dgvCostDriver.Item("DRIVER_WEIGHT", iRecord).Value), Convert.ToString(dgvCostDriver.Item("DRIVER_ID", iRecord).Value).Replace("'", "''"))
             ExecuteSQL(str_sql, cnnPCPACK)
         Next
         MsgBox("Proccess has been executed succesfully!", MsgBoxStyle.Information, "Inform")
@@ -181,7 +181,7 @@ ExitFunction:
     Private Sub dgvCostDriver_CellBeginEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles dgvCostDriver.CellBeginEdit
         'Save old value cells
         vPreviousRow = e.RowIndex
-        vPreviousValue = dgvCostDriver.Item("driver_weight", e.RowIndex).Value
+        vPreviousValue = dgvCostDriver.Item("DRIVER_WEIGHT", e.RowIndex).Value
         ' This is the total of the other rows before the edit, and RecalculateRatio uses it as the
         ' base for the shares.
         vPreviousTotalWeight = Math.Round(CalculateTotalWeight() - vPreviousValue, 2)
@@ -217,6 +217,8 @@ ExitFunction:
             End If
 
         Next
+        ' The change is spread once: Save's check runs this again and must not add it twice.
+        vPreviousValue = dgvCostDriver.Item("DRIVER_WEIGHT", vPreviousRow).Value
         lblTotalWeight.Text = CalculateTotalWeight() * 100 & "%"
     End Sub
 #End Region
