@@ -18,7 +18,7 @@ Public Class frmAssignFunc
         cboUserName.SelectedIndex = 0
         cboSWP_Code.SelectedIndex = 0
     End Sub
-    Private Sub cboSWP_Code_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboSWP_Code.SelectedIndexChanged
+    Private Sub cboSWP_Code_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboSWP_Code.SelectedIndexChanged, cboUserName.SelectedIndexChanged
         GetData()
     End Sub
     ''' <summary>
@@ -42,16 +42,16 @@ Public Class frmAssignFunc
         While rdo.Read
             For i As Integer = 0 To dgvFunction.RowCount - 1
                 If rdo("menu_id") = dgvFunction("menu_id", i).Value And rdo("permitted") = "Y" Then
-                    dgvFunction("chk", i).Value = CInt(1)
+                    dgvFunction("chk", i).Value = True
                 End If
             Next
         End While
         If vDisplay = True Then
-            For i As Integer = 0 To dgvFunction.RowCount - 1
-                ' Cells never ticked hold Nothing, which Visual Basic compares as 0, so those rows
-                ' are hidden too.
+            For i As Integer = dgvFunction.RowCount - 1 To 0 Step -1
+                ' Unticked rows go from the table: a bound grid can't hide its current row. Cells
+                ' never ticked hold Nothing, which Visual Basic compares as 0, so those rows go too.
                 If dgvFunction("chk", i).Value = 0 Then
-                    dgvFunction.Rows(i).Visible = False
+                    ds.Tables(0).Rows(i).Delete()
                 Else
                     rowCount = rowCount + 1
                 End If
@@ -90,7 +90,7 @@ Public Class frmAssignFunc
 
             modPC_PACK.ExecuteSQL(strSQL, modCOMMON.cnnPCPACK)
             For i As Integer = 0 To dgvFunction.RowCount - 1
-                If dgvFunction("chk", i).Value = 1 Then
+                If dgvFunction("chk", i).Value = True Then
                     strSQL = String.Format("INSERT INTO C009 VALUES('A','{0}','{1}','{2}','Y','U10001','LAPTOP',SYSDATE,' ','0.0.0.0')", SqlText(cboUserName.Text), SqlText(cboSWP_Code.Text), dgvFunction("menu_id", i).Value)
                     modPC_PACK.ExecuteSQL(strSQL, modCOMMON.cnnPCPACK)
                 End If

@@ -57,12 +57,12 @@ Public Class frmAssignUser
         ' reads the current row of dgvFunction.
         CheckRight()
 
-        ' Hides unticked users and recounts only the ticked ones, e.g. 40 users with 3 ticked
-        ' shows 3.
+        ' Drops unticked users from the table (a bound grid can't hide its current row) and
+        ' recounts only the ticked ones, e.g. 40 users with 3 ticked shows 3.
         If vDisplay = True Then
-            For i = 0 To Me.dgvUser.RowCount - 1
+            For i = Me.dgvUser.RowCount - 1 To 0 Step -1
                 If dgvUser.Item("chk", i).Value = 0 Then
-                    Me.dgvUser.Rows(i).Visible = False
+                    ds.Tables(0).Rows(i).Delete()
                 Else
                     iCounter = iCounter + 1
                 End If
@@ -89,7 +89,7 @@ Public Class frmAssignUser
         While Rs.Read
             For i = 0 To Me.dgvUser.RowCount - 1
                 If Rs.Item("uname") = Me.dgvUser.Item("uname", i).Value Then
-                    Me.dgvUser.Item("chk", i).Value = 1
+                    Me.dgvUser.Item("chk", i).Value = True
                 End If
             Next
         End While
@@ -119,10 +119,10 @@ Public Class frmAssignUser
         Dim strSQL As String = ""
 
         Try
-            ' RowCount also counts rows hidden by the assigned-only filter, so those rows are
-            ' saved here too; unticked rows get a DELETE.
+            ' Rows dropped by the assigned-only filter are left as they are; unticked rows get a
+            ' DELETE.
             For i = 0 To Me.dgvUser.RowCount - 1
-                If Me.dgvUser.Item("chk", i).Value = 1 Then
+                If Me.dgvUser.Item("chk", i).Value = True Then
                     If IsExistedRecord("C009", "uname", "menu_id", "permitted", Me.dgvUser.Item("uname", i).Value, Me.dgvFunction.Item("menu_id", Me.dgvFunction.CurrentRow.Index).Value, "Y", cnnPCPACK) Then
                         ' No-op statement so the ExecuteSQL after the If runs for both branches
                         ' without inserting a duplicate grant.
