@@ -1,13 +1,9 @@
 ''' <summary>Jobs 4 and 5: the cost drivers with their weights, and the constants of the method.</summary>
 Public Class CostDriversTests
-    Private Shared Function Row(ByVal f As frmCostDrivers, ByVal id As String) As Integer
-        Return f.dgvCostDriver.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("DRIVER_ID").Value) = id).Index
-    End Function
-
     ''' <summary>Edits a weight as a user does, so CellBeginEdit and CellEndEdit fire.</summary>
     Private Shared Sub EditWeight(ByVal f As frmCostDrivers, ByVal id As String, ByVal weight As String)
         Dim g As DataGridView = f.dgvCostDriver
-        g.CurrentCell = g("DRIVER_WEIGHT", Row(f, id))
+        g.CurrentCell = g("DRIVER_WEIGHT", RowOf(f.dgvCostDriver, "DRIVER_ID", id))
         Assert.True(g.BeginEdit(True))
         g.EditingControl.Text = weight
         Assert.True(g.EndEdit())
@@ -53,7 +49,7 @@ Public Class CostDriversTests
                    Assert.Contains("existed", Messages(1))
                    Assert.Equal("Analyst capability", Db.Scalar("SELECT driver_name FROM cost_drivers WHERE driver_id = 'ACAP'"))
 
-                   f.dgvCostDriver.CurrentCell = f.dgvCostDriver("DRIVER_NAME", Row(f, "CPLX"))
+                   f.dgvCostDriver.CurrentCell = f.dgvCostDriver("DRIVER_NAME", RowOf(f.dgvCostDriver, "DRIVER_ID", "CPLX"))
                    Answering(Sub() f.cmdEdit.PerformClick(),
                              Dialog(Of frmCostDrivers_1)(Sub(d)
                                                              Assert.Equal("CPLX", d.txtDriverID.Text)
@@ -69,7 +65,7 @@ Public Class CostDriversTests
                    Assert.Equal(1, Db.Rows("SELECT 1 FROM cost_drivers WHERE driver_id = 'CPLX' AND driver_name = 'Complexity' AND driver_range = 3").Rows.Count)
                    Assert.False(m_IsEditMode)
 
-                   f.dgvCostDriver.CurrentCell = f.dgvCostDriver("DRIVER_NAME", Row(f, "CPLX"))
+                   f.dgvCostDriver.CurrentCell = f.dgvCostDriver("DRIVER_NAME", RowOf(f.dgvCostDriver, "DRIVER_ID", "CPLX"))
                    Answering(Sub() f.cmdDelete.PerformClick(), Press(DialogResult.Yes), Press(DialogResult.OK))
                    Assert.Equal(0, Db.Rows("SELECT 1 FROM cost_drivers WHERE driver_id = 'CPLX'").Rows.Count)
                    Assert.Equal("10", f.lblRowCount.Text)
@@ -86,9 +82,9 @@ Public Class CostDriversTests
 
                    ' 0.15 lowered to 0.05 spreads 0.10 over the others by their share of 0.85.
                    EditWeight(f, "ACAP", "0.05")
-                   Assert.Equal(0.112, CDbl(f.dgvCostDriver("DRIVER_WEIGHT", Row(f, "AEXP")).Value), 6)
-                   Assert.Equal(0.168, CDbl(f.dgvCostDriver("DRIVER_WEIGHT", Row(f, "PCAP")).Value), 6)
-                   Assert.Equal(0.056, CDbl(f.dgvCostDriver("DRIVER_WEIGHT", Row(f, "DOCU")).Value), 6)
+                   Assert.Equal(0.112, CDbl(f.dgvCostDriver("DRIVER_WEIGHT", RowOf(f.dgvCostDriver, "DRIVER_ID", "AEXP")).Value), 6)
+                   Assert.Equal(0.168, CDbl(f.dgvCostDriver("DRIVER_WEIGHT", RowOf(f.dgvCostDriver, "DRIVER_ID", "PCAP")).Value), 6)
+                   Assert.Equal(0.056, CDbl(f.dgvCostDriver("DRIVER_WEIGHT", RowOf(f.dgvCostDriver, "DRIVER_ID", "DOCU")).Value), 6)
                    Assert.Equal("100%", f.lblTotalWeight.Text)
                    Assert.True(f.cmdSave.Enabled)
 
@@ -107,19 +103,19 @@ Public Class CostDriversTests
                    Dim f As frmCostDrivers = Open(Of frmCostDrivers)(mdi, mdi.mnuCostDrivers)
                    EditWeight(f, "ACAP", "-0.1")
                    Assert.Contains("greater or equal to 0", f.ep.GetError(f.dgvCostDriver))
-                   Assert.Equal(0.15, CDbl(f.dgvCostDriver("DRIVER_WEIGHT", Row(f, "ACAP")).Value), 6)
+                   Assert.Equal(0.15, CDbl(f.dgvCostDriver("DRIVER_WEIGHT", RowOf(f.dgvCostDriver, "DRIVER_ID", "ACAP")).Value), 6)
 
                    ' Without the ratio the others stay, and the total may not pass 100%.
                    f.chkAutoCalculate.Checked = False
                    EditWeight(f, "ACAP", "0.3")
                    Assert.Contains("not valid", f.ep.GetError(f.lblTotalWeight))
-                   Assert.Equal(0.15, CDbl(f.dgvCostDriver("DRIVER_WEIGHT", Row(f, "ACAP")).Value), 6)
+                   Assert.Equal(0.15, CDbl(f.dgvCostDriver("DRIVER_WEIGHT", RowOf(f.dgvCostDriver, "DRIVER_ID", "ACAP")).Value), 6)
                    Assert.False(f.cmdSave.Enabled)
 
                    EditWeight(f, "ACAP", "0.1")
                    Assert.Equal("", f.ep.GetError(f.lblTotalWeight))
                    Assert.Equal("95%", f.lblTotalWeight.Text)
-                   Assert.Equal(0.1, CDbl(f.dgvCostDriver("DRIVER_WEIGHT", Row(f, "AEXP")).Value), 6)
+                   Assert.Equal(0.1, CDbl(f.dgvCostDriver("DRIVER_WEIGHT", RowOf(f.dgvCostDriver, "DRIVER_ID", "AEXP")).Value), 6)
                    Answering(Sub() f.cmdSave.PerformClick(), Press(DialogResult.OK))
                    Assert.Equal(0.1D, Weight("ACAP"))
                    Assert.Equal(0.95D, CDec(Db.Scalar("SELECT SUM(driver_weight) FROM cost_drivers")))

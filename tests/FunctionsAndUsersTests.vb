@@ -2,7 +2,7 @@
 Public Class FunctionsAndUsersTests
     ''' <summary>Makes the row whose column holds value the grid's current row.</summary>
     Private Shared Sub SelectRow(ByVal dgv As DataGridView, ByVal column As String, ByVal value As String)
-        dgv.CurrentCell = dgv(column, dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(column).Value) = value).Index)
+        dgv.CurrentCell = dgv(column, RowOf(dgv, column, value))
     End Sub
 
     Private Shared Function FillFunc(ByVal actflg As String, ByVal swp As String, ByVal id As String, ByVal name As String) As Action(Of Form)

@@ -2,10 +2,6 @@ Imports System.Reflection
 
 ''' <summary>Job 9: the rights, saved by frmAssignFunc and frmAssignUser, that the menu obeys.</summary>
 Public Class RightsTests
-    Private Shared Function Row(ByVal g As DataGridView, ByVal column As String, ByVal value As String) As Integer
-        Return g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(column).Value) = value).Index
-    End Function
-
     Private Shared Function Ticked(ByVal g As DataGridView, ByVal column As String) As String()
         Return g.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Cells("chk").Value = True).Select(Function(r) CStr(r.Cells(column).Value)).ToArray()
     End Function
@@ -32,7 +28,7 @@ Public Class RightsTests
                    Assert.Empty(Ticked(f.dgvFunction, "menu_id"))
                    Assert.Equal(19, f.dgvFunction.RowCount)
 
-                   f.dgvFunction("chk", Row(f.dgvFunction, "menu_id", "frmCostDrivers")).Value = True
+                   f.dgvFunction("chk", RowOf(f.dgvFunction, "menu_id", "frmCostDrivers")).Value = True
                    Answering(Sub() f.cmdSave.PerformClick(), Press(DialogResult.OK))
                    Assert.Equal({"frmCostDrivers"}, GuestRights())
                    Assert.Equal(19, CInt(Db.Scalar("SELECT COUNT(*) FROM C009 WHERE uname = 'ADMIN'")))
@@ -69,19 +65,19 @@ Public Class RightsTests
                    Assert.Equal("frmAddFunc", f.dgvFunction("menu_id", f.dgvFunction.CurrentRow.Index).Value)
                    Assert.Equal({"ADMIN"}, Ticked(f.dgvUser, "uname"))
 
-                   ClickRow(f.dgvFunction, Row(f.dgvFunction, "menu_id", "frmConstValue"))
-                   f.dgvUser("chk", Row(f.dgvUser, "uname", "GUEST")).Value = True
+                   ClickRow(f.dgvFunction, RowOf(f.dgvFunction, "menu_id", "frmConstValue"))
+                   f.dgvUser("chk", RowOf(f.dgvUser, "uname", "GUEST")).Value = True
                    Answering(Sub() f.cmdSave.PerformClick(), Press(DialogResult.OK))
                    Assert.Equal({"frmConstValue"}, GuestRights())
                    Assert.Equal(19, CInt(Db.Scalar("SELECT COUNT(*) FROM C009 WHERE uname = 'ADMIN'")))
 
                    ' Another function shows its own holders; back again, GUEST is ticked from the database.
-                   ClickRow(f.dgvFunction, Row(f.dgvFunction, "menu_id", "frmFind"))
+                   ClickRow(f.dgvFunction, RowOf(f.dgvFunction, "menu_id", "frmFind"))
                    Assert.Equal({"ADMIN"}, Ticked(f.dgvUser, "uname"))
-                   ClickRow(f.dgvFunction, Row(f.dgvFunction, "menu_id", "frmConstValue"))
+                   ClickRow(f.dgvFunction, RowOf(f.dgvFunction, "menu_id", "frmConstValue"))
                    Assert.Equal({"ADMIN", "GUEST"}, Ticked(f.dgvUser, "uname"))
 
-                   f.dgvUser("chk", Row(f.dgvUser, "uname", "GUEST")).Value = False
+                   f.dgvUser("chk", RowOf(f.dgvUser, "uname", "GUEST")).Value = False
                    Answering(Sub() f.cmdSave.PerformClick(), Press(DialogResult.OK))
                    Assert.Empty(GuestRights())
                    Assert.Equal(19, CInt(Db.Scalar("SELECT COUNT(*) FROM C009 WHERE uname = 'ADMIN'")))

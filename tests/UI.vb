@@ -116,6 +116,11 @@ Public Module UI
         Return mdi
     End Function
 
+    ''' <summary>The index of the first grid row whose column holds value.</summary>
+    Public Function RowOf(ByVal g As DataGridView, ByVal column As String, ByVal value As String) As Integer
+        Return g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(column).Value) = value).Index
+    End Function
+
     ''' <summary>Clicks a menu entry of the main window and returns the child it opened.</summary>
     Public Function Open(Of T As Form)(ByVal mdi As Form, ByVal item As ToolStripMenuItem) As T
         item.PerformClick()
