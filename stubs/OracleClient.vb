@@ -153,23 +153,12 @@ Namespace System.Data.OracleClient
             End Using
         End Function
 
-        ' Reads every row into memory and closes the server's reader before returning.
+        ' Reads every row into memory, as Fill does, so the server's reader is closed before returning.
         Public Function ExecuteReader() As OracleDataReader
             Dim table As New DataTable()
             Using cmd As MySqlCommand = ToMySql()
-                Using rd As MySqlDataReader = cmd.ExecuteReader()
-                    For i As Integer = 0 To rd.FieldCount - 1
-                        Dim name As String = rd.GetName(i)
-                        While table.Columns.Contains(name)
-                            name &= "_"
-                        End While
-                        table.Columns.Add(name, rd.GetFieldType(i))
-                    Next
-                    Dim values(rd.FieldCount - 1) As Object
-                    While rd.Read()
-                        rd.GetValues(values)
-                        table.Rows.Add(values)
-                    End While
+                Using da As New MySqlDataAdapter(cmd)
+                    da.Fill(table)
                 End Using
             End Using
             Return New OracleDataReader(table)
