@@ -11,54 +11,29 @@ Namespace Excel
     Public Class Application
         Private ReadOnly mWorkbooks As New Workbooks()
 
-        Public Property Visible() As Boolean
-        Public Property DisplayAlerts() As Boolean = True
-
         Public ReadOnly Property Workbooks() As Workbooks
             Get
                 Return mWorkbooks
             End Get
         End Property
 
+        ' The workbooks are held in memory: nothing is left to release.
         Public Sub Quit()
-            mWorkbooks.Clear()
         End Sub
     End Class
 
     Public Class Workbooks
-        Private ReadOnly mOpen As New List(Of Workbook)
-
         ''' <summary>Reads the workbook at the path (.xls or .xlsx).</summary>
         Public Function Open(ByVal Filename As String) As Workbook
-            Dim wb As New Workbook(Me, Filename)
-            mOpen.Add(wb)
-            Return wb
+            Return New Workbook(Filename)
         End Function
-
-        Public ReadOnly Property Count() As Integer
-            Get
-                Return mOpen.Count
-            End Get
-        End Property
-
-        Friend Sub Remove(ByVal wb As Workbook)
-            mOpen.Remove(wb)
-        End Sub
-
-        Friend Sub Clear()
-            mOpen.Clear()
-        End Sub
     End Class
 
     Public Class Workbook
-        Private ReadOnly mOwner As Workbooks
         Private ReadOnly mSheets As New Sheets()
-        Private ReadOnly mFullName As String
 
-        Friend Sub New(ByVal owner As Workbooks, ByVal path As String)
-            mOwner = owner
-            mFullName = System.IO.Path.GetFullPath(path)
-            Using stream As New FileStream(mFullName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+        Friend Sub New(ByVal path As String)
+            Using stream As New FileStream(path, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                 Using reader As ExcelDataReader.IExcelDataReader = ExcelDataReader.ExcelReaderFactory.CreateReader(stream)
                     Do
                         Dim rows As New List(Of Object())
@@ -69,23 +44,11 @@ Namespace Excel
                             Next
                             rows.Add(values)
                         End While
-                        mSheets.Add(New Worksheet(reader.Name, rows))
+                        mSheets.Add(New Worksheet(rows))
                     Loop While reader.NextResult()
                 End Using
             End Using
         End Sub
-
-        Public ReadOnly Property FullName() As String
-            Get
-                Return mFullName
-            End Get
-        End Property
-
-        Public ReadOnly Property Name() As String
-            Get
-                Return System.IO.Path.GetFileName(mFullName)
-            End Get
-        End Property
 
         Public ReadOnly Property Worksheets() As Sheets
             Get
@@ -93,18 +56,12 @@ Namespace Excel
             End Get
         End Property
 
-        Public ReadOnly Property Sheets() As Sheets
-            Get
-                Return mSheets
-            End Get
-        End Property
-
+        ' Read once when opened: nothing to save or release.
         Public Sub Close(Optional ByVal SaveChanges As Object = Nothing)
-            mOwner.Remove(Me)
         End Sub
     End Class
 
-    ''' <summary>The sheets of a workbook, by 1-based number or by name.</summary>
+    ''' <summary>The sheets of a workbook, by 1-based number.</summary>
     Public Class Sheets
         Private ReadOnly mList As New List(Of Worksheet)
 
@@ -112,33 +69,19 @@ Namespace Excel
             mList.Add(ws)
         End Sub
 
-        Public ReadOnly Property Count() As Integer
+        Default Public ReadOnly Property Item(ByVal index As Integer) As Worksheet
             Get
-                Return mList.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Object) As Worksheet
-            Get
-                If TypeOf index Is String Then
-                    For Each ws As Worksheet In mList
-                        If String.Equals(ws.Name, CStr(index), StringComparison.OrdinalIgnoreCase) Then Return ws
-                    Next
-                    Throw New ArgumentException("No sheet named " & CStr(index))
-                End If
-                Return mList(CInt(index) - 1)
+                Return mList(index - 1)
             End Get
         End Property
     End Class
 
     Public Class Worksheet
-        Private ReadOnly mName As String
         Private ReadOnly mRows As List(Of Object())
         Private ReadOnly mRowCount As Integer
         Private ReadOnly mColumnCount As Integer
 
-        Friend Sub New(ByVal name As String, ByVal rows As List(Of Object()))
-            mName = name
+        Friend Sub New(ByVal rows As List(Of Object()))
             mRows = rows
             ' The used range is taken from A1 to the last row and column holding a value.
             For r As Integer = 0 To rows.Count - 1
@@ -154,12 +97,6 @@ Namespace Excel
         Private Shared Function IsBlank(ByVal v As Object) As Boolean
             Return v Is Nothing OrElse v Is DBNull.Value OrElse (TypeOf v Is String AndAlso CStr(v) = "")
         End Function
-
-        Public ReadOnly Property Name() As String
-            Get
-                Return mName
-            End Get
-        End Property
 
         ''' <summary>The value at a 1-based row and column; Nothing for a blank cell.</summary>
         Friend Function ValueAt(ByVal row As Integer, ByVal col As Integer) As Object
@@ -215,11 +152,6 @@ Namespace Excel
             End Get
         End Property
 
-        Public ReadOnly Property Value2() As Object
-            Get
-                Return mSheet.ValueAt(mRow, mCol)
-            End Get
-        End Property
     End Class
 
     Public Class UsedRange
