@@ -46,23 +46,11 @@ Namespace DevExpress.XtraEditors.Controls
 
     ''' <summary>A button of an editor: kept, not drawn.</summary>
     Public Class EditorButton
-        Private mKind As ButtonPredefines = ButtonPredefines.Combo
-
         Public Sub New()
         End Sub
 
         Public Sub New(ByVal kind As ButtonPredefines)
-            mKind = kind
         End Sub
-
-        Public Property Kind() As ButtonPredefines
-            Get
-                Return mKind
-            End Get
-            Set(ByVal value As ButtonPredefines)
-                mKind = value
-            End Set
-        End Property
     End Class
 
     Public Class EditorButtonCollection
@@ -295,15 +283,6 @@ Namespace DevExpress.XtraEditors
             End Get
         End Property
 
-        Public Property EditValue() As Object
-            Get
-                Return Checked
-            End Get
-            Set(ByVal value As Object)
-                Checked = (value IsNot Nothing AndAlso value IsNot DBNull.Value AndAlso CBool(value))
-            End Set
-        End Property
-
         Protected Overrides Sub OnCheckedChanged(ByVal e As EventArgs)
             MyBase.OnCheckedChanged(e)
             RaiseEvent EditValueChanged(Me, e)
@@ -380,15 +359,6 @@ Namespace DevExpress.XtraEditors
             Get
                 Return mProperties
             End Get
-        End Property
-
-        Public Property EditValue() As Object
-            Get
-                Return Text
-            End Get
-            Set(ByVal value As Object)
-                If value Is Nothing OrElse value Is DBNull.Value Then Text = "" Else Text = value.ToString()
-            End Set
         End Property
     End Class
 
