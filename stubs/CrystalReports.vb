@@ -10,22 +10,10 @@ Namespace CrystalDecisions.Shared
     End Class
 
     Public Interface IParameterField
-        Property Name() As String
     End Interface
 
     Public Class ParameterField
         Implements IParameterField
-
-        Private mName As String = ""
-
-        Public Property Name() As String Implements IParameterField.Name
-            Get
-                Return mName
-            End Get
-            Set(ByVal value As String)
-                mName = value
-            End Set
-        End Property
     End Class
 
 End Namespace
@@ -33,16 +21,6 @@ End Namespace
 Namespace CrystalDecisions.CrystalReports.Engine
 
     Public Class Section
-        Private mName As String = ""
-
-        Public Property Name() As String
-            Get
-                Return mName
-            End Get
-            Set(ByVal value As String)
-                mName = value
-            End Set
-        End Property
     End Class
 
     Public Class ReportDefinition
@@ -50,9 +28,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
         Friend Sub New()
             For i As Integer = 1 To 5
-                Dim s As New Section()
-                s.Name = "Section" & i
-                mSections.Add(s)
+                mSections.Add(New Section())
             Next
         End Sub
 
@@ -104,8 +80,6 @@ Namespace CrystalDecisions.CrystalReports.Engine
                 If ds.Tables.Count > 0 Then mData = ds.Tables(0) Else mData = Nothing
             ElseIf TypeOf dataSource Is DataTable Then
                 mData = DirectCast(dataSource, DataTable)
-            ElseIf TypeOf dataSource Is DataView Then
-                mData = DirectCast(dataSource, DataView).ToTable()
             Else
                 Throw New ArgumentException("SetDataSource takes a DataTable or a DataSet.")
             End If
