@@ -39,7 +39,7 @@ Namespace System.Data.OracleClient
 
         Public Sub Open()
             Inner.Open()
-            Using cmd As New MySqlCommand("SET SESSION sql_mode='ORACLE'", Inner)
+            Using cmd As New MySqlCommand("SET SESSION sql_mode='ORACLE,STRICT_ALL_TABLES'", Inner)
                 cmd.ExecuteNonQuery()
             End Using
         End Sub

@@ -42,8 +42,8 @@ else
     setsid /usr/sbin/mariadbd --no-defaults --user=root --datadir="$DIR/data" \
         --socket="$SOCK" --pid-file="$DIR/mariadbd.pid" --log-error="$DIR/mariadbd.err" \
         --bind-address="$HOST" --port="$PORT" --skip-name-resolve \
-        --lower-case-table-names=1 --sql-mode=ORACLE \
-        --character-set-server=utf8mb4 --collation-server=utf8mb4_general_ci \
+        --lower-case-table-names=1 --sql-mode=ORACLE,STRICT_ALL_TABLES \
+        --character-set-server=utf8mb4 --collation-server=utf8mb4_nopad_bin \
         </dev/null >/dev/null 2>&1 &
     for i in $(seq 1 60); do
         ping && break
@@ -65,7 +65,7 @@ fi
 # The program's connection string: Data Source=PCPACK;User ID=PCPACK;Password=<password>
 client <<'SQL'
 DROP DATABASE IF EXISTS PCPACK;
-CREATE DATABASE PCPACK;
+CREATE DATABASE PCPACK COLLATE utf8mb4_nopad_bin;
 DROP USER IF EXISTS 'PCPACK'@'127.0.0.1';
 DROP USER IF EXISTS 'PCPACK'@'localhost';
 CREATE USER 'PCPACK'@'127.0.0.1' IDENTIFIED BY '<password>';

@@ -20,6 +20,8 @@ Public Class CostDriversTests
                    Dim f As frmCostDrivers = Open(Of frmCostDrivers)(mdi, mdi.mnuCostDrivers)
                    Assert.Equal(10, f.dgvCostDriver.RowCount)
 
+                   ' An edit closed unsaved leaves the next Add in add mode.
+                   Answering(Sub() f.cmdEdit.PerformClick(), Dialog(Of frmCostDrivers_1)(Sub(d) d.cmdClose.PerformClick()))
                    Answering(Sub() f.cmdAdd.PerformClick(),
                              Dialog(Of frmCostDrivers_1)(Sub(d)
                                                              d.cboACTFLG.Text = "D"
@@ -93,6 +95,11 @@ Public Class CostDriversTests
                    Assert.Equal(0.11D, Weight("AEXP"))
                    Assert.Equal(0.17D, Weight("PCAP"))
                    Assert.Equal(0.06D, Weight("DOCU"))
+
+                   ' A refused edit after the save goes back to the saved weights, and Save waits for a valid edit.
+                   EditWeight(f, "TOOL", "-0.1")
+                   Assert.Equal(0.05, CDbl(f.dgvCostDriver("DRIVER_WEIGHT", RowOf(f.dgvCostDriver, "DRIVER_ID", "ACAP")).Value), 6)
+                   Assert.False(f.cmdSave.Enabled)
                End Sub)
     End Sub
 
@@ -140,7 +147,16 @@ Public Class CostDriversTests
                    Assert.Equal(3D, CDec(Db.Scalar("SELECT const_value FROM common_const WHERE const_name = 'NO_PROJECT_KNN'")))
 
                    f.txtThreshold1.Text = "99.5"
+                   f.txtThreshold2.Text = "100"
+                   f.cmdSave.PerformClick()
+                   Assert.Contains("invalid", f.ep.GetError(f.txtThreshold2))
+                   ' A later failure on k clears the threshold's mark.
                    f.txtThreshold2.Text = "0.5"
+                   f.txtNoCluster.Text = "0"
+                   f.cmdSave.PerformClick()
+                   Assert.Contains("not valid", f.ep.GetError(f.txtNoCluster))
+                   Assert.Equal("", f.ep.GetError(f.txtThreshold2))
+                   f.txtNoCluster.Text = "6"
                    Answering(Sub() f.cmdSave.PerformClick(), Press(DialogResult.OK))
                    Assert.False(f.Visible)
                    Assert.Equal(6D, CDec(Db.Scalar("SELECT const_value FROM common_const WHERE const_name = 'NO_PROJECT_KNN'")))

@@ -116,9 +116,9 @@ Public Class FindTests
                                                End Sub))
                    Assert.IsType(Of rptEstimatedProject)(shown)
 
-                   f.Close()
-                   Assert.False(blnReport)
+                   ' A plain Find opened beside it keeps Report disabled.
                    Assert.False(Open(Of frmFind)(mdi, mdi.mnuFind).cmdReport.Enabled)
+                   Assert.True(f.cmdReport.Enabled)
                End Sub)
     End Sub
 End Class

@@ -26,7 +26,7 @@ Public Class FunctionsAndUsersTests
                    Assert.Contains("successful", Messages(0))
                    f.cboSWP_Code.Text = "SYS"
                    f.cmdList.PerformClick()
-                   Assert.Equal("1", f.lblRowCount.Text)
+                   Assert.Equal("2", f.lblRowCount.Text)
                    Assert.Equal("frmTest", f.dgvFuncList("menu_id", 0).Value)
 
                    Answering(Sub() f.cmdEdit.PerformClick(),
@@ -43,8 +43,8 @@ Public Class FunctionsAndUsersTests
                    Assert.Equal("Renamed", f.dgvFuncList("menu_name", 0).Value)
 
                    Answering(Sub() f.cmdDelete.PerformClick(), Press(DialogResult.Yes), Press(DialogResult.OK))
-                   Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM C008 WHERE swp_code = 'SYS'")))
-                   Assert.Equal("0", f.lblRowCount.Text)
+                   Assert.Equal(1L, CLng(Db.Scalar("SELECT COUNT(*) FROM C008 WHERE swp_code = 'SYS'")))
+                   Assert.Equal("1", f.lblRowCount.Text)
                End Sub)
     End Sub
 

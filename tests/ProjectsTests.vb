@@ -42,6 +42,16 @@ Public Class ProjectsTests
                    Assert.Equal(#6/30/2010#, row("ENDDATE"))
                    Assert.IsType(Of DBNull)(row("SCRS"))
                    Assert.Equal(0D, CDec(row("EST_WRK_HOUR")))
+
+                   ' With every project deleted, the first one added gets id 1.
+                   ExecuteSQL("DELETE FROM projects", cnnPCPACK)
+                   Answering(Sub() f.cmdAdd.PerformClick(), Press(DialogResult.No),
+                             Dialog(Of frmProjects_1)(Sub(d)
+                                                          d.txtProjectName.Text = "First"
+                                                          d.cmdSave.PerformClick()
+                                                      End Sub),
+                             Press(DialogResult.OK))
+                   Assert.Equal({"1 First"}, Names(f))
                End Sub)
     End Sub
 
@@ -125,20 +135,22 @@ Public Class ProjectsTests
     End Sub
 
     <Fact>
-    Public Sub AWorkbookWithoutDataWithAStrangeColumnOrUnreadableImportsNothing()
+    Public Sub AWorkbookWithoutDataWithAStrangeColumnTextForANumberOrUnreadableImportsNothing()
         UI.Run(Sub()
                    Dim f As frmProjects = OpenProjects()
                    Answering(Sub() f.cmdAdd.PerformClick(), Press(DialogResult.Yes),
                              Dialog(Of frmImportProject)(Sub(d)
-                                                             For Each file As String In {"projects-nodata.xlsx", "projects-badheader.xlsx", "missing.xlsx"}
+                                                             For Each file As String In {"projects-nodata.xlsx", "projects-badheader.xlsx", "projects-badnumber.xlsx", "missing.xlsx"}
                                                                  d.txtFileName.Text = Path.Combine(Db.Root, "tests", file)
                                                                  d.cmdImport.PerformClick()
                                                              Next
                                                          End Sub),
-                             Press(DialogResult.OK), Press(DialogResult.OK), Press(DialogResult.OK))
+                             Press(DialogResult.OK), Press(DialogResult.OK), Press(DialogResult.OK), Press(DialogResult.OK))
                    Assert.Contains("no project", Messages(1))
                    Assert.Contains("[COLOUR]", Messages(2))
-                   Assert.Contains("can't be read", Messages(3))
+                   ' A good row before the one with "three" in NDEV is rolled back with it.
+                   Assert.Contains("No project has been imported", Messages(3))
+                   Assert.Contains("can't be read", Messages(4))
                    Assert.Equal(6, CInt(Db.Scalar("SELECT COUNT(*) FROM projects")))
                End Sub)
     End Sub

@@ -23,8 +23,15 @@ Public Class StartTests
                    Assert.False(m_IsLogin)
                    Assert.False(mdi.Visible)
 
+                   ' The password is compared exactly, case and trailing spaces included.
+                   For Each password As String In {"ADMIN", "admin "}
+                       SignIn("ADMIN", password, Press(DialogResult.OK))
+                       Assert.False(m_IsLogin)
+                   Next
+                   Assert.IsType(Of DBNull)(Db.Scalar("SELECT login FROM users WHERE uname = 'ADMIN'"))
+
                    mdi = SignIn("OLDUSER", "old", Press(DialogResult.OK))
-                   Assert.Contains("not valid", Messages(1))
+                   Assert.Contains("not valid", Messages(3))
                    Assert.False(m_IsLogin)
                    Assert.IsType(Of DBNull)(Db.Scalar("SELECT login FROM users WHERE uname = 'OLDUSER'"))
                End Sub)

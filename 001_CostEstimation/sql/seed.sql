@@ -25,6 +25,7 @@ INSERT INTO C008 (ACTFLG, SWP_CODE, MENU_ID, MENU_NAME) VALUES ('A', 'CES', 'frm
 INSERT INTO C008 (ACTFLG, SWP_CODE, MENU_ID, MENU_NAME) VALUES ('A', 'CES', 'frmEditUser', 'Edit user');
 INSERT INTO C008 (ACTFLG, SWP_CODE, MENU_ID, MENU_NAME) VALUES ('A', 'CES', 'frmAssignFunc', 'Assign functions to a user');
 INSERT INTO C008 (ACTFLG, SWP_CODE, MENU_ID, MENU_NAME) VALUES ('A', 'CES', 'frmAssignUser', 'Assign users to a function');
+INSERT INTO C008 (ACTFLG, SWP_CODE, MENU_ID, MENU_NAME) VALUES ('A', 'SYS', 'frmUser', 'Users');
 
 -- Users: ADMIN may open everything, GUEST nothing, OLDUSER is disabled.
 INSERT INTO USERS (ACTFLG, UNAME, FULLNAME, PASSWORD, LOGIN, LOGOUT) VALUES ('A', 'ADMIN', 'Administrator', 'admin', NULL, NULL);

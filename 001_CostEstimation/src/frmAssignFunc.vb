@@ -35,6 +35,7 @@ Public Class frmAssignFunc
         dgvFunction.DataSource = Nothing
         If ds.Tables(0).Rows.Count > 0 Then
             dgvFunction.DataSource = ds.Tables(0)
+            dgvFunction.AutoResizeColumns()
             lblRowCount.Text = ds.Tables(0).Rows.Count
         End If
         strSQL = String.Format("SELECT menu_id, permitted FROM C009 WHERE uname ='{0}' AND swp_code = '{1}'", SqlText(cboUserName.Text), SqlText(cboSWP_Code.Text))

@@ -42,6 +42,7 @@ Public Class frmAssignUser
         dgvFunction.DataSource = Nothing
         If ds.Tables(0).Rows.Count > 0 Then
             dgvFunction.DataSource = ds.Tables(0)
+            dgvFunction.AutoResizeColumns()
             lblRowCount.Text = ds.Tables(0).Rows.Count
         End If
 
@@ -50,6 +51,7 @@ Public Class frmAssignUser
         dgvUser.DataSource = Nothing
         If ds.Tables(0).Rows.Count > 0 Then
             dgvUser.DataSource = ds.Tables(0)
+            dgvUser.AutoResizeColumns()
             lbNumberOfUser.Text = ds.Tables(0).Rows.Count
         End If
 

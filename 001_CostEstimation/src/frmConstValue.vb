@@ -110,6 +110,7 @@ Public Class frmConstValue
         IsValidEntry = True
         ep.SetError(txtNoCluster, "")
         ep.SetError(txtThreshold1, "")
+        ep.SetError(txtThreshold2, "")
 
         If txtNoCluster.Text.Trim = "" Then
             ep.SetError(txtNoCluster, "You have to input k value for K-Nearest Neighbor method!")

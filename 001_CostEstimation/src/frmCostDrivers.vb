@@ -51,6 +51,7 @@ Public Class frmCostDrivers
 #Region "Task Events"
     Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAdd.Click
         Dim frm As New frmCostDrivers_1
+        m_IsEditMode = False
         frm.ShowDialog(Me)
         Call GetData()
     End Sub
@@ -165,6 +166,8 @@ ExitFunction:
             str_sql = String.Format("UPDATE Cost_drivers SET driver_weight = {0} WHERE driver_id = '{1}'", CDbl(dgvCostDriver.Item("DRIVER_WEIGHT", iRecord).Value), Convert.ToString(dgvCostDriver.Item("DRIVER_ID", iRecord).Value).Replace("'", "''"))
             ExecuteSQL(str_sql, cnnPCPACK)
         Next
+        ' A later refused edit goes back to what was saved here.
+        ds.Tables(0).AcceptChanges()
         MsgBox("Proccess has been executed succesfully!", MsgBoxStyle.Information, "Inform")
     End Sub
 #End Region
@@ -189,6 +192,7 @@ ExitFunction:
 
     Private Sub dgvCostDriver_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvCostDriver.CellEndEdit
         If IsValidEntry() = False Then
+            cmdSave.Enabled = False
             Exit Sub
         End If
         lblTotalWeight.Text = CalculateTotalWeight() * 100 & "%"

@@ -391,6 +391,7 @@ Public Class frmFind
         ds = GetOracleDataset(strSQL, cnnPCPACK)
         If ds.Tables(0).Rows.Count > 0 Then
             dgdPrjList.DataSource = ds.Tables(0)
+            dgdPrjList.AutoResizeColumns()
         Else
             MsgBox("Can't find any project(s) with these conditions!", MsgBoxStyle.Exclamation, "Inform")
             dgdPrjList.DataSource = Nothing

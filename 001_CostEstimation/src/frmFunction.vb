@@ -32,6 +32,7 @@ Public Class frmFunction
         dgvFuncList.DataSource = Nothing
         If ds.Tables(0).Rows.Count > 0 Then
             dgvFuncList.DataSource = ds.Tables(0)
+            dgvFuncList.AutoResizeColumns()
             lblRowCount.Text = ds.Tables(0).Rows.Count
         Else
             lblRowCount.Text = "0"

@@ -118,12 +118,12 @@ Partial Class frmMDI
         'mnuAssignFunc
         '
         Me.mnuAssignFunc.Name = "mnuAssignFunc"
-        Me.mnuAssignFunc.Text = "Assign functions to a &user"
+        Me.mnuAssignFunc.Text = "&Assign functions to a user"
         '
         'mnuAssignUser
         '
         Me.mnuAssignUser.Name = "mnuAssignUser"
-        Me.mnuAssignUser.Text = "Assign users to a &function"
+        Me.mnuAssignUser.Text = "Assign users &to a function"
         '
         'frmMDI
         '

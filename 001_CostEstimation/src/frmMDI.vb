@@ -87,9 +87,10 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnuReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuReport.Click
-        ' frmFind enables Report only while blnReport is True, and clears it when it closes.
+        ' frmFind reads blnReport in its Load: only the frmFind opened here enables Report.
         blnReport = True
-        If Not OpenForm(New frmFind) Then blnReport = False
+        OpenForm(New frmFind)
+        blnReport = False
     End Sub
 
     Private Sub mnuFunction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFunction.Click

@@ -30,6 +30,7 @@ Public Class frmProjects
         ' With no rows, the grid and the count label keep whatever they showed before.
         If ds.Tables(0).Rows.Count > 0 Then
             dgvProjectList.DataSource = ds.Tables(0)
+            dgvProjectList.AutoResizeColumns()
             lblRowCount.Text = ds.Tables(0).Rows.Count
         End If
     End Sub

@@ -24,6 +24,7 @@ Public Class frmUser
         dgvUserList.DataSource = Nothing
         If ds.Tables(0).Rows.Count > 0 Then
             dgvUserList.DataSource = ds.Tables(0)
+            dgvUserList.AutoResizeColumns()
             lblRowCount.Text = ds.Tables(0).Rows.Count
         Else
             lblRowCount.Text = "0"

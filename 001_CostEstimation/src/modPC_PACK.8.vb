@@ -158,9 +158,8 @@ Partial Public Module modPC_PACK
     Function GetNoOfProject() As Integer
         Dim rs As OracleClient.OracleDataReader
 
-        ' This returns the largest project_id, not a count of rows. On an empty table MAX yields
-        ' NULL, and the assignment to Integer throws, with nothing here to catch it.
-        strSQL = "SELECT MAX(project_id) FROM projects"
+        ' This returns the largest project_id, not a count of rows; 0 on an empty table.
+        strSQL = "SELECT NVL(MAX(project_id), 0) FROM projects"
         rs = GetOracleDataReader(strSQL, cnnPCPACK)
         rs.Read()
         GetNoOfProject = rs(0)
