@@ -1,8 +1,9 @@
 ' Stand-in for System.Data.OracleClient: Oracle can't be had here; hands on to MariaDB through MySqlConnector.
 ' "Data Source=X;User ID=U;Password=P" opens database X as user U on the server that
 ' COSTESTIMATION_DB_HOST / COSTESTIMATION_DB_PORT name (default 127.0.0.1:3307, see stubs/start-db.sh),
-' in sql_mode ORACLE. ":name" placeholders become "@name". Readers hold their rows in memory, so
-' the server's reader is closed at once and a program may leave many readers open.
+' in sql_mode ORACLE,STRICT_ALL_TABLES (too long a value or text for a number fails, as on Oracle).
+' ":name" placeholders become "@name". Readers hold their rows in memory, so the server's reader
+' is closed at once and a program may leave many readers open.
 Imports System.Collections.Generic
 Imports System.Data
 Imports System.Data.Common
