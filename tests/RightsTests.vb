@@ -88,4 +88,24 @@ Public Class RightsTests
                    Assert.Equal("1", f.lbNumberOfUser.Text)
                End Sub)
     End Sub
+    <Fact>
+    Public Sub AUserGrantedAFunctionOfAnotherSystemKeepsHisGrantOfTheSameMenuIdHere()
+        UI.Run(Sub()
+                   Dim adminUsers As String = "SELECT swp_code FROM C009 WHERE uname = 'ADMIN' AND menu_id = 'frmUser' ORDER BY swp_code"
+                   Dim mdi As frmMDI = SignIn("ADMIN", "admin")
+                   Dim f As frmAssignUser = Open(Of frmAssignUser)(mdi, mdi.mnuAssignUser)
+                   f.cboSWP_Code.SelectedItem = "SYS"
+                   Assert.Equal("frmUser", f.dgvFunction("menu_id", f.dgvFunction.CurrentRow.Index).Value)
+                   Assert.Empty(Ticked(f.dgvUser, "uname"))
+
+                   f.dgvUser("chk", RowOf(f.dgvUser, "uname", "ADMIN")).Value = True
+                   Answering(Sub() f.cmdSave.PerformClick(), Press(DialogResult.OK))
+                   Assert.Equal({"CES", "SYS"}, Db.Rows(adminUsers).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+
+                   f.dgvUser("chk", RowOf(f.dgvUser, "uname", "ADMIN")).Value = False
+                   Answering(Sub() f.cmdSave.PerformClick(), Press(DialogResult.OK))
+                   Assert.Equal({"CES"}, Db.Rows(adminUsers).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+                   Assert.NotNull(Open(Of frmUser)(mdi, mdi.mnuUser))
+               End Sub)
+    End Sub
 End Class

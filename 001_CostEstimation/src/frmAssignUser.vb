@@ -125,7 +125,7 @@ Public Class frmAssignUser
             ' DELETE.
             For i = 0 To Me.dgvUser.RowCount - 1
                 If Me.dgvUser.Item("chk", i).Value = True Then
-                    If IsExistedRecord("C009", "uname", "menu_id", "permitted", Me.dgvUser.Item("uname", i).Value, Me.dgvFunction.Item("menu_id", Me.dgvFunction.CurrentRow.Index).Value, "Y", cnnPCPACK) Then
+                    If IsExistedRecord("C009", "uname", "swp_code", "menu_id", "permitted", Me.dgvUser.Item("uname", i).Value, Me.cboSWP_Code.Text, Me.dgvFunction.Item("menu_id", Me.dgvFunction.CurrentRow.Index).Value, "Y", cnnPCPACK) Then
                         ' No-op statement so the ExecuteSQL after the If runs for both branches
                         ' without inserting a duplicate grant.
                         strSQL = "SELECT 1 FROM dual"
@@ -134,7 +134,7 @@ Public Class frmAssignUser
                     End If
                     ExecuteSQL(strSQL, cnnPCPACK)
                 Else
-                    strSQL = String.Format("DELETE FROM C009 WHERE uname = '{0}' AND menu_id = '{1}'", SqlText(Me.dgvUser.Item("uname", i).Value), SqlText(Me.dgvFunction.Item("menu_id", Me.dgvFunction.CurrentRow.Index).Value))
+                    strSQL = String.Format("DELETE FROM C009 WHERE uname = '{0}' AND menu_id = '{1}' AND swp_code = '{2}'", SqlText(Me.dgvUser.Item("uname", i).Value), SqlText(Me.dgvFunction.Item("menu_id", Me.dgvFunction.CurrentRow.Index).Value), SqlText(Me.cboSWP_Code.Text))
                     ExecuteSQL(strSQL, cnnPCPACK)
                 End If
             Next
