@@ -6,8 +6,13 @@ Public Class RightsTests
         Return g.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Cells("chk").Value = True).Select(Function(r) CStr(r.Cells(column).Value)).ToArray()
     End Function
 
+    ''' <summary>The first column of each row the query returns.</summary>
+    Private Shared Function FirstColumn(ByVal sql As String) As String()
+        Return Db.Rows(sql).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+    End Function
+
     Private Shared Function GuestRights() As String()
-        Return Db.Rows("SELECT menu_id FROM C009 WHERE uname = 'GUEST' AND swp_code = 'CES' AND permitted = 'Y'").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+        Return FirstColumn("SELECT menu_id FROM C009 WHERE uname = 'GUEST' AND swp_code = 'CES' AND permitted = 'Y'")
     End Function
 
     ''' <summary>Clicks a row of the grid as a user does: it becomes current, then MouseClick.</summary>
@@ -88,6 +93,7 @@ Public Class RightsTests
                    Assert.Equal("1", f.lbNumberOfUser.Text)
                End Sub)
     End Sub
+
     <Fact>
     Public Sub AUserGrantedAFunctionOfAnotherSystemKeepsHisGrantOfTheSameMenuIdHere()
         UI.Run(Sub()
@@ -100,11 +106,11 @@ Public Class RightsTests
 
                    f.dgvUser("chk", RowOf(f.dgvUser, "uname", "ADMIN")).Value = True
                    Answering(Sub() f.cmdSave.PerformClick(), Press(DialogResult.OK))
-                   Assert.Equal({"CES", "SYS"}, Db.Rows(adminUsers).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+                   Assert.Equal({"CES", "SYS"}, FirstColumn(adminUsers))
 
                    f.dgvUser("chk", RowOf(f.dgvUser, "uname", "ADMIN")).Value = False
                    Answering(Sub() f.cmdSave.PerformClick(), Press(DialogResult.OK))
-                   Assert.Equal({"CES"}, Db.Rows(adminUsers).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+                   Assert.Equal({"CES"}, FirstColumn(adminUsers))
                    Assert.NotNull(Open(Of frmUser)(mdi, mdi.mnuUser))
                End Sub)
     End Sub
