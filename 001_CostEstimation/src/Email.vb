@@ -33,7 +33,10 @@ Module Email
 
         If Not (resourceStream Is Nothing) Then
             Dim reader As New StreamReader(resourceStream)
-            imgFromResource = New Bitmap(resourceStream)
+            ' The copy does not depend on the stream, so the stream can be closed.
+            Using tmpImg As New Bitmap(resourceStream)
+                imgFromResource = New Bitmap(tmpImg)
+            End Using
             reader.Close()
         End If
         Return imgFromResource
@@ -74,13 +77,12 @@ Module Email
             msg.BodyEncoding = System.Text.Encoding.UTF8
             msg.Subject = Subject
 
-            ' Each ";"-separated entry is added as is. An empty entry, such as one left by a
-            ' trailing ";", makes Bcc.Add throw. The whole send then ends in the Catch, so nothing
-            ' is sent.
+            ' Each ";"-separated entry is added as is. Empty entries, such as one left by a
+            ' trailing ";", are skipped.
             If BccAdd <> "" Then
                 Dim addresses() As String = BccAdd.Split(CChar(";"))
                 For Each address As String In addresses
-                    msg.Bcc.Add(address)
+                    If address.Trim <> "" Then msg.Bcc.Add(address)
                 Next
             End If
 
@@ -121,7 +123,7 @@ Module Email
 
         Dim from_email, to_email, to_pref As String
         Dim cmdTmp As OracleClient.OracleCommand
-        Dim drTmp As OracleClient.OracleDataReader
+        Dim drTmp As OracleClient.OracleDataReader = Nothing
 
         Try
             ' a. Get sender (from_uname) email_address
@@ -132,10 +134,8 @@ Module Email
             cmdTmp = New OracleClient.OracleCommand(strSQL, cnnPCPACK)
             cmdTmp.Parameters.AddWithValue("uname", v_from_uname)
             drTmp = cmdTmp.ExecuteReader
-            ' The result of Read is ignored. If the uname has no row, reading column 0 throws, and
-            ' the outer Catch shows the error even when v_show_sending_error is False.
-            drTmp.Read()
-            from_email = drTmp(0)
+            ' With no row or a NULL address, from_email stays Nothing and fails the check below.
+            If drTmp.Read() AndAlso Not IsDBNull(drTmp(0)) Then from_email = drTmp(0)
             drTmp.Close()
 
             ' b. Get receiver (to_uname) email_address & its prefered option
@@ -175,6 +175,7 @@ Module Email
             End If
 
         Catch excError As Exception
+            If Not IsNothing(drTmp) Then drTmp.Close()
             MsgBox(excError.ToString, MsgBoxStyle.Critical, strMsgBox_ErrorMsg)
 
         End Try

@@ -15,6 +15,7 @@ Partial Public Module modPC_PACK
             End If
             dr.Close()
         Catch ex As System.Exception
+            MonthIsClosed = True
             MsgBox(ex.ToString, MsgBoxStyle.Critical, strMsgBox_ErrorMsg)
         End Try
         cmd = Nothing
@@ -41,6 +42,7 @@ Partial Public Module modPC_PACK
 			
             rs = GetOracleDataReader(v_strsql, v_connection)
             v_cbo.Items.Clear()
+            v_cbo.AutoCompleteCustomSource.Clear()
             v_cbo.DropDownStyle = ComboBoxStyle.DropDown
             v_cbo.AutoCompleteMode = AutoCompleteMode.SuggestAppend
             v_cbo.AutoCompleteSource = AutoCompleteSource.CustomSource
@@ -72,6 +74,7 @@ Partial Public Module modPC_PACK
             v_cbo.DropDownStyle = ComboBoxStyle.DropDown
             v_cbo.AutoCompleteMode = AutoCompleteMode.SuggestAppend
             v_cbo.AutoCompleteSource = AutoCompleteSource.CustomSource
+            v_cbo.AutoCompleteCustomSource.Clear()
             For Each row In ds.Tables(0).Rows
                 v_cbo.AutoCompleteCustomSource.Add(row.Item(v_display_member).ToString())
             Next
@@ -106,7 +109,7 @@ Partial Public Module modPC_PACK
         Try
             If (v_str.Length > 0) Then
                 v_end = v_str.IndexOf(vbCrLf, v_begin)
-                While (v_end > 0 AndAlso v_end <= v_str.Length)
+                While (v_end >= 0 AndAlso v_end <= v_str.Length)
                     If (Not v_str.Substring(v_begin, v_end - v_begin) = vbCrLf) Then
                         arr.Add(v_str.Substring(v_begin, v_end - v_begin).Trim)
                     End If
@@ -150,6 +153,7 @@ Partial Public Module modPC_PACK
             Else
                 IsSystemRecord = False
             End If
+            rs.Close()
             rs = Nothing
         Catch ex As System.Exception
             MsgBox(ex.ToString, MsgBoxStyle.Critical, strMsgBox_ErrorMsg)
@@ -177,7 +181,7 @@ Partial Public Module modPC_PACK
         sExList = sExList & ".TO.TT.TN.TR.TM.TC.TV.UG.UA.AE.UK.US.UY.UM.UZ.VU.VA.VE.VN.VG.VI"
         sExList = sExList & ".WF.WS.EH.YE.YU.ZR.ZM.ZW"
         sExList = sExList.ToUpper
-        If InStr(sExList, sEXT) <> 0 Then EXTisOK = True
+        If InStr(sExList & ".", sEXT & ".") <> 0 AndAlso InStr(2, sEXT, ".") = 0 Then EXTisOK = True
     End Function
 	
     Public Sub DeleteTempTable(ByVal v_connection As OracleConnection, ByVal v_table_name As String, ByVal v_uname As String)
@@ -264,6 +268,7 @@ Partial Public Module modPC_PACK
             End If
             rs.Close()
         Catch ex As System.Exception
+            IsDuplicatedPK = True
             MsgBox(ex.ToString, MsgBoxStyle.Critical, strMsgBox_ErrorMsg)
         End Try
     End Function

@@ -85,6 +85,7 @@ Partial Module modPC_PACK
 
     Function ImportFromXLS(ByVal strFilePath As String, Optional ByVal Sheetname As String = "Sheet1") As DataTable
         Dim strConnString As String
+        Dim cnn As OleDbConnection = Nothing
 
         Try
             'Configure connection to Excel so that the worksheet 
@@ -96,7 +97,7 @@ Partial Module modPC_PACK
                             "Extended Properties=Excel 8.0;"
 
             'Connect Excel
-            Dim cnn As New OleDbConnection(strConnString)
+            cnn = New OleDbConnection(strConnString)
             cnn.Open()
 
             Dim cmd As New OleDbCommand("SELECT * FROM [" & Sheetname & "$]", cnn)
@@ -114,6 +115,8 @@ Partial Module modPC_PACK
             ImportFromXLS = dt
         Catch ex As Exception
             ImportFromXLS = Nothing
+            If Not IsNothing(cnn) Then cnn.Close()
+            MsgBox(ex.ToString, MsgBoxStyle.Critical, strMsgBox_ErrorMsg)
         Finally
 
         End Try
@@ -204,9 +207,9 @@ Partial Module modPC_PACK
                 Next
 
                 If v_suppress_comma = True Then
-                    v_line = v_line & v_qualifier & v_orclreader(v_fieldCount - 1).ToString.Replace(",", "") & v_qualifier & v_delimiter
+                    v_line = v_line & v_qualifier & v_orclreader(v_fieldCount - 1).ToString.Replace(",", "") & v_qualifier
                 Else
-                    v_line = v_line & v_qualifier & v_orclreader(v_fieldCount - 1) & v_qualifier & v_delimiter
+                    v_line = v_line & v_qualifier & v_orclreader(v_fieldCount - 1) & v_qualifier
                 End If
 
                 v_iomsgwrt.WriteLine(v_line)
@@ -235,7 +238,7 @@ Partial Module modPC_PACK
 
     Public Function ExportCSV(ByVal v_header As String, ByVal v_dt As Data.DataTable) As String
         Dim v_msg As String = ""
-        Dim v_iomsgwrt As StreamWriter
+        Dim v_iomsgwrt As StreamWriter = Nothing
         Dim v_savedialog As New SaveFileDialog
         Dim v_dtreader As DataTableReader = Nothing
         Dim v_fieldCount As Integer = 0
@@ -266,6 +269,7 @@ Partial Module modPC_PACK
         Catch ex As Exception
             v_msg = "-1"
             If Not IsNothing(v_dtreader) Then v_dtreader.Close()
+            If Not IsNothing(v_iomsgwrt) Then v_iomsgwrt.Close()
             MsgBox(ex.ToString, MsgBoxStyle.Critical, strMsgBox_ErrorMsg)
         End Try
 
@@ -281,7 +285,7 @@ Partial Module modPC_PACK
 
     Public Function ExportCSV(ByVal v_header As String, ByVal v_dt As Data.DataTable, ByVal strDelimeter As String) As String
         Dim v_msg As String = ""
-        Dim v_iomsgwrt As StreamWriter
+        Dim v_iomsgwrt As StreamWriter = Nothing
         Dim v_savedialog As New SaveFileDialog
         Dim v_dtreader As DataTableReader = Nothing
         Dim v_fieldCount As Integer = 0
@@ -312,6 +316,7 @@ Partial Module modPC_PACK
         Catch ex As Exception
             v_msg = "-1"
             If Not IsNothing(v_dtreader) Then v_dtreader.Close()
+            If Not IsNothing(v_iomsgwrt) Then v_iomsgwrt.Close()
             MsgBox(ex.ToString, MsgBoxStyle.Critical, strMsgBox_ErrorMsg)
         End Try
 
@@ -386,10 +391,10 @@ Partial Module modPC_PACK
             If Not NumCheck(dd) Then Return False
             If Not NumCheck(mm) Then Return False
             If Not NumCheck(yy) Then Return False
-            yyyy = Mid(pd, 7, 4)
-            m = Mid(pd, 1, 2)
-            If CInt(Mid(pd, 4, 2)) > 12 Then Return False
-            d = New Date(CInt(yyyy), CInt(Mid(pd, 4, 2)), CInt(m))
+            yyyy = yy
+            m = dd
+            If CInt(mm) > 12 Then Return False
+            d = New Date(CInt(yyyy), CInt(mm), CInt(m))
             If d > Today Then
                 pres_date = ""
                 Return False
@@ -493,10 +498,12 @@ Partial Module modPC_PACK
                     v_retv = "YES"
                     v_reader.Close()
                 Else
+                    v_reader.Close()
                     strSQL = "SELECT 'X' FROM w002 WHERE actflg='A' AND wr_no='" + Replace(v_wr_no, "'", "''") + "'"
                     v_reader = GetOracleDataReader(strSQL, cnnPCPACK)
                     If v_reader.HasRows Then
                         v_retv = "YES"
+                        v_reader.Close()
                     Else
                         v_retv = "NO"
                         v_reader.Close()
@@ -521,6 +528,7 @@ Partial Module modPC_PACK
             Else
                 PART_NOIsExisted = False
             End If
+            reader.Close()
             reader = Nothing
         Catch ex As Exception
             MsgBox(ex.ToString, MsgBoxStyle.Critical, strMsgBox_ErrorMsg)

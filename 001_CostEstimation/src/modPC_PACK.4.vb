@@ -170,6 +170,7 @@ Partial Module modPC_PACK
             Else
                 bolStat = False
             End If
+            oraDtRdr.Close()
             oraDtRdr = Nothing
 
         Catch excSQL As Exception
@@ -209,6 +210,7 @@ Partial Module modPC_PACK
             Else
                 bolStat = False
             End If
+            oraDtRdr.Close()
             oraDtRdr = Nothing
 
         Catch excSQL As Exception
@@ -277,12 +279,35 @@ Partial Module modPC_PACK
                              "   AND pr_flg='Y'"
 
                 Case "PO_FLG"
+                    strSQL = "SELECT po_flg FROM gpu502 " & _
+                             " WHERE actflg='A' " & _
+                             "   AND uname=:uname AND sec_code=:sec_code " & _
+                             "   AND po_flg='Y'"
+
                 Case "RN_FLG"
+                    strSQL = "SELECT rn_flg FROM gpu502 " & _
+                             " WHERE actflg='A' " & _
+                             "   AND uname=:uname AND sec_code=:sec_code " & _
+                             "   AND rn_flg='Y'"
+
                 Case "PL_FLG"
+                    strSQL = "SELECT pl_flg FROM gpu502 " & _
+                             " WHERE actflg='A' " & _
+                             "   AND uname=:uname AND sec_code=:sec_code " & _
+                             "   AND pl_flg='Y'"
+
                 Case "BTV_FLG"
+                    strSQL = "SELECT btv_flg FROM gpu502 " & _
+                             " WHERE actflg='A' " & _
+                             "   AND uname=:uname AND sec_code=:sec_code " & _
+                             "   AND btv_flg='Y'"
             End Select
 
             oraCmnd = New OracleCommand(strSQL, cnnPCPACK)
+            If strSQL.Contains(":uname") Then
+                oraCmnd.Parameters.AddWithValue(":uname", strUserName)
+                oraCmnd.Parameters.AddWithValue(":sec_code", sec_code)
+            End If
             oraDtRdr = oraCmnd.ExecuteReader()
 
             If oraDtRdr.HasRows Then

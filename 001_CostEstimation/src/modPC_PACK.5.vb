@@ -274,6 +274,7 @@ Partial Public Module modPC_PACK
             Else
                 RN_NO_HasBeenDeleted = False
             End If
+            drRN.Close()
             drRN = Nothing
         Catch exp As Exception
             MsgBox(exp.ToString, MsgBoxStyle.Critical, strMsgBox_ErrorMsg)
@@ -295,8 +296,8 @@ Partial Public Module modPC_PACK
                          "AND apv_stat = 'APVD'"
             Else
                 strSQL = "SELECT po_no FROM gpu112 " & _
-                         "WHERE actflg = 'A' AND rn_type='" & Replace(rn_type, "'", "''") & "' AND po_no = " & _
-                         "(SELECT po_no FROM gpu114 WHERE rn_no = '" & Replace(rn_no, "'", "''") & "') " & _
+                         "WHERE actflg = 'A' AND po_no = " & _
+                         "(SELECT po_no FROM gpu114 WHERE rn_type='" & Replace(rn_type, "'", "''") & "' AND rn_no = '" & Replace(rn_no, "'", "''") & "') " & _
                          "AND apv_stat = 'APVD'"
             End If
             cmdTemp = New OracleCommand(strSQL, cnnPCPACK)

@@ -152,6 +152,7 @@ Partial Public Module modPC_PACK
             Else
                 UOM_CODE_IsExisted = False
             End If
+            dtReader.Close()
         Catch ex As Exception
             MsgBox(ex.ToString, MsgBoxStyle.Critical, strMsgBox_ErrorMsg)
         End Try
@@ -174,6 +175,7 @@ Partial Public Module modPC_PACK
             Else
                 INV_TYPE_IsExisted = False
             End If
+            dtReader.Close()
         Catch ex As Exception
             MsgBox(ex.ToString, MsgBoxStyle.Critical, strMsgBox_ErrorMsg)
         End Try
@@ -277,6 +279,7 @@ Partial Public Module modPC_PACK
             Else
                 ITEM_CODE_IsRegularInSection = False
             End If
+            dtReader.Close()
             dtReader = Nothing
         Catch ex As Exception
             MsgBox(ex.ToString, MsgBoxStyle.Critical, strMsgBox_ErrorMsg)
@@ -385,12 +388,13 @@ Partial Public Module modPC_PACK
                 ' CStr on a NULL column throws, so the catch shows the error and the function
                 ' returns "".
                 GPU_GetINV_SNByRN_NO = CStr(dR(0))
-                dR.Close()
             Else
                 GPU_GetINV_SNByRN_NO = ""
             End If
+            dR.Close()
 
         Catch ex As Exception
+            If Not IsNothing(dR) Then dR.Close()
             MsgBox(ex.ToString, MsgBoxStyle.Critical, strMsgBox_ErrorMsg)
         End Try
         cmd = Nothing : dR = Nothing
@@ -417,6 +421,7 @@ Partial Public Module modPC_PACK
             End If
             dR.Close()
         Catch ex As Exception
+            If Not IsNothing(dR) Then dR.Close()
             MsgBox(ex.ToString, MsgBoxStyle.Critical, strMsgBox_ErrorMsg)
         End Try
         cmd = Nothing : dR = Nothing
@@ -436,10 +441,10 @@ Partial Public Module modPC_PACK
             If dR.HasRows Then
                 dR.Read()
                 GPU_GetTypeOfReceivingNote = CStr(dR(0))
-                dR.Close()
             Else
                 GPU_GetTypeOfReceivingNote = ""
             End If
+            dR.Close()
             dR = Nothing : cmd = Nothing
         Catch ex As Exception
             MsgBox(ex.ToString, MsgBoxStyle.Critical, strMsgBox_ErrorMsg)

@@ -280,11 +280,11 @@ Partial Module modPC_PACK
                         ioStream.WriteLine(str)
                     End While
                     ioStream.Close()
-                    reader.Close()
                 End If
                 save_dialog = Nothing
                 ioStream = Nothing
             End If
+            reader.Close()
             cmdData = Nothing
             reader = Nothing
         Catch ex As Exception
@@ -310,6 +310,7 @@ Partial Module modPC_PACK
                 GPU_WELTADEXAccountIsRegistered = False
                 MsgBox("Trong hệ thống chưa đăng ký tài khoản thanh toán của WELTADEX. Quá trình kiểm tra bị hủy bỏ.", MsgBoxStyle.Critical, strMsgBox_Title)
             End If
+            reader.Close()
             cmdData = Nothing
             reader = Nothing
         Catch ex As Exception
@@ -364,11 +365,11 @@ Partial Module modPC_PACK
                         ioStream.WriteLine(str)
                     End While
                     ioStream.Close()
-                    reader.Close()
                 End If
                 save_dialog = Nothing
                 ioStream = Nothing
             End If
+            reader.Close()
             cmdData = Nothing
             reader = Nothing
         Catch ex As Exception
@@ -410,11 +411,11 @@ Partial Module modPC_PACK
                         ioStream.WriteLine(str)
                     End While
                     ioStream.Close()
-                    reader.Close()
                 End If
                 save_dialog = Nothing
                 ioStream = Nothing
             End If
+            reader.Close()
             cmdData = Nothing
             reader = Nothing
         Catch ex As Exception
@@ -512,11 +513,11 @@ Partial Module modPC_PACK
                         ioStream.WriteLine(str)
                     End While
                     ioStream.Close()
-                    reader.Close()
                 End If
                 save_dialog = Nothing
                 ioStream = Nothing
             End If
+            reader.Close()
             cmdData = Nothing
             reader = Nothing
         Catch ex As Exception
@@ -577,6 +578,7 @@ Partial Module modPC_PACK
                 End If
             End If
 
+            reader.Close()
             reader = Nothing
         Catch ex As Exception
             MsgBox(ex.ToString, MsgBoxStyle.Critical, strMsgBox_ErrorMsg)

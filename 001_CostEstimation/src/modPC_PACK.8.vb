@@ -34,7 +34,7 @@ Partial Public Module modPC_PACK
                 While drwResult.Read = True
                     ' Every field is wrapped in single quotes, in the same column order as the
                     ' header line above.
-                    swReader.WriteLine("'" & drwResult("RN_NO") & "','" & drwResult("RN_TYPE") & "','" & drwResult("PO_NO") & "','" & drwResult("SPLR_CODE") & "','" & drwResult("ITEM_CODE") & "','" & drwResult("ITEM_NAME_E") & "','" & drwResult("ITEM_NAME_V") & "','" & drwResult("UOM_CODE") & "','" & drwResult("QTY") & "','" & drwResult("CUR_CODE_RN") & "','" & drwResult("PRICE_RN") & "','" & drwResult("ACT_DLV_DAT") & "','" & drwResult("INV_SN") & "','" & drwResult("INV_NO") & "','" & drwResult("ISS_DAT") & "','" & drwResult("CUR_CODE_INV") & "','" & drwResult("PRICE_INV") & "','" & drwResult("PR_NO") & "','" & drwResult("RQST_SEC") & "','" & drwResult("RQST_OPTR") & "','" & drwResult("CVSN_OPTR") & "','" & drwResult("PRICE_RN_CTB") & "','" & drwResult("PRICE_INV_CTB") & "','" & drwResult("REASON") & "'")
+                    swReader.WriteLine("'" & drwResult("RN_NO") & "','" & drwResult("RN_TYPE") & "','" & drwResult("PO_NO") & "','" & drwResult("SPLR_CODE") & "','" & drwResult("ITEM_CODE") & "','" & drwResult("ITEM_NAME_V") & "','" & drwResult("ITEM_NAME_E") & "','" & drwResult("UOM_CODE") & "','" & drwResult("QTY") & "','" & drwResult("CUR_CODE_RN") & "','" & drwResult("PRICE_RN") & "','" & drwResult("ACT_DLV_DAT") & "','" & drwResult("INV_SN") & "','" & drwResult("INV_NO") & "','" & drwResult("ISS_DAT") & "','" & drwResult("CUR_CODE_INV") & "','" & drwResult("PRICE_INV") & "','" & drwResult("PR_NO") & "','" & drwResult("RQST_SEC") & "','" & drwResult("RQST_OPTR") & "','" & drwResult("CVSN_OPTR") & "','" & drwResult("PRICE_RN_CTB") & "','" & drwResult("PRICE_INV_CTB") & "','" & drwResult("REASON") & "'")
                 End While
                 swReader.Close()
                 drwResult.Close()
@@ -43,6 +43,8 @@ Partial Public Module modPC_PACK
 
         Catch ex As Exception
             ' Errors are only shown to the user; the sub then returns normally.
+            If Not IsNothing(drwResult) Then drwResult.Close()
+            If Not IsNothing(swReader) Then swReader.Close()
             MsgBox(ex.ToString, MsgBoxStyle.Critical, strMsgBox_ErrorMsg)
         End Try
 
@@ -74,10 +76,10 @@ Partial Public Module modPC_PACK
 
             'Phase1: Count Number of Items in Receiving Note that have Matching Invoice
             strSQL = "SELECT SUM(cnt) FROM (" &
-                                "SELECT COUNT(*) cnt FROM gpu115 WHERE actflg = 'A' AND rn_no = '" & Replace(v_rn_no, "'", "''") & "' GROUP BY rn_no UNION " &
-                                "SELECT COUNT(*) cnt FROM gpu117 WHERE actflg = 'A' AND rn_no = '" & Replace(v_rn_no, "'", "''") & "' GROUP BY rn_no UNION " &
-                                "SELECT COUNT(*) cnt FROM gpu118 WHERE actflg = 'A' AND rn_no = '" & Replace(v_rn_no, "'", "''") & "' GROUP BY rn_no UNION " &
-                                "SELECT COUNT(*) cnt FROM gpu119 WHERE actflg = 'A' AND rn_no = '" & Replace(v_rn_no, "'", "''") & "' GROUP BY rn_no) GROUP BY cnt"
+                                "SELECT COUNT(*) cnt FROM gpu115 WHERE actflg = 'A' AND rn_no = '" & Replace(v_rn_no, "'", "''") & "' GROUP BY rn_no UNION ALL " &
+                                "SELECT COUNT(*) cnt FROM gpu117 WHERE actflg = 'A' AND rn_no = '" & Replace(v_rn_no, "'", "''") & "' GROUP BY rn_no UNION ALL " &
+                                "SELECT COUNT(*) cnt FROM gpu118 WHERE actflg = 'A' AND rn_no = '" & Replace(v_rn_no, "'", "''") & "' GROUP BY rn_no UNION ALL " &
+                                "SELECT COUNT(*) cnt FROM gpu119 WHERE actflg = 'A' AND rn_no = '" & Replace(v_rn_no, "'", "''") & "' GROUP BY rn_no) HAVING COUNT(*) > 0"
             drw = GetOracleDataReader(strSQL, cnnPCPACK)
             If drw.HasRows = True Then
                 drw.Read()
@@ -120,11 +122,11 @@ Partial Public Module modPC_PACK
                     ' one invoice also covers 2 items on another note, the total is 7, not 5, so
                     ' the result is "FALSE".
                     strSQL = "SELECT SUM(cnt) FROM ( " &
-                                "SELECT COUNT(*) cnt FROM gpu115 t1, gpu114 t2 WHERE t1.rn_no = t2.rn_no AND t1.actflg = 'A' AND t2.actflg = 'A' AND t2.splr_code = '" & Replace(str_splr_code, "'", "''") & "' AND inv_sn = '" & Replace(str_invoice(0, i - 1), "'", "''") & "' AND inv_no = '" & Replace(str_invoice(1, i - 1), "'", "''") & "' GROUP BY inv_sn, inv_no UNION " &
-                                "SELECT COUNT(*) cnt FROM gpu117 t1, gpu114 t2 WHERE t1.rn_no = t2.rn_no AND t1.actflg = 'A' AND t2.actflg = 'A' AND t2.splr_code = '" & Replace(str_splr_code, "'", "''") & "' AND inv_sn = '" & Replace(str_invoice(0, i - 1), "'", "''") & "' AND inv_no = '" & Replace(str_invoice(1, i - 1), "'", "''") & "' GROUP BY inv_sn, inv_no UNION " &
-                                "SELECT COUNT(*) cnt FROM gpu118 t1, gpu114 t2 WHERE t1.rn_no = t2.rn_no AND t1.actflg = 'A' AND t2.actflg = 'A' AND t2.splr_code = '" & Replace(str_splr_code, "'", "''") & "' AND inv_sn = '" & Replace(str_invoice(0, i - 1), "'", "''") & "' AND inv_no = '" & Replace(str_invoice(1, i - 1), "'", "''") & "' GROUP BY inv_sn, inv_no UNION " &
+                                "SELECT COUNT(*) cnt FROM gpu115 t1, gpu114 t2 WHERE t1.rn_no = t2.rn_no AND t1.actflg = 'A' AND t2.actflg = 'A' AND t2.splr_code = '" & Replace(str_splr_code, "'", "''") & "' AND inv_sn = '" & Replace(str_invoice(0, i - 1), "'", "''") & "' AND inv_no = '" & Replace(str_invoice(1, i - 1), "'", "''") & "' GROUP BY inv_sn, inv_no UNION ALL " &
+                                "SELECT COUNT(*) cnt FROM gpu117 t1, gpu114 t2 WHERE t1.rn_no = t2.rn_no AND t1.actflg = 'A' AND t2.actflg = 'A' AND t2.splr_code = '" & Replace(str_splr_code, "'", "''") & "' AND inv_sn = '" & Replace(str_invoice(0, i - 1), "'", "''") & "' AND inv_no = '" & Replace(str_invoice(1, i - 1), "'", "''") & "' GROUP BY inv_sn, inv_no UNION ALL " &
+                                "SELECT COUNT(*) cnt FROM gpu118 t1, gpu114 t2 WHERE t1.rn_no = t2.rn_no AND t1.actflg = 'A' AND t2.actflg = 'A' AND t2.splr_code = '" & Replace(str_splr_code, "'", "''") & "' AND inv_sn = '" & Replace(str_invoice(0, i - 1), "'", "''") & "' AND inv_no = '" & Replace(str_invoice(1, i - 1), "'", "''") & "' GROUP BY inv_sn, inv_no UNION ALL " &
                                 "SELECT COUNT(*) cnt FROM gpu119 t1, gpu114 t2 WHERE t1.rn_no = t2.rn_no AND t1.actflg = 'A' AND t2.actflg = 'A' AND t2.splr_code = '" & Replace(str_splr_code, "'", "''") & "' AND inv_sn = '" & Replace(str_invoice(0, i - 1), "'", "''") & "' AND inv_no = '" & Replace(str_invoice(1, i - 1), "'", "''") & "' GROUP BY inv_sn, inv_no" &
-                              ") GROUP BY cnt"
+                              ")"
                     drw = GetOracleDataReader(strSQL, cnnPCPACK)
                     drw.Read()
                     ' drw(0) comes back as an Object and is converted implicitly under Option
@@ -140,6 +142,7 @@ Partial Public Module modPC_PACK
             End If
         Catch ex As Exception
             GPU_OneReceivingNoteIsEquivalentToOneInvoiceOnly = "-1"
+            If Not IsNothing(drw) Then drw.Close()
             MsgBox(ex.ToString, MsgBoxStyle.Critical, strMsgBox_ErrorMsg)
         End Try
         drw = Nothing

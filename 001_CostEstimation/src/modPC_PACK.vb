@@ -122,6 +122,7 @@ Partial Public Module modPC_PACK
                 DEALER_CODE_IsExisted = False
             End If
 
+            oraReader.Close()
             oraReader = Nothing
 
         Catch ex As Exception
@@ -148,6 +149,7 @@ Partial Public Module modPC_PACK
                 PCPACKS_InvoiceHasBeenUsed = False
             End If
 
+            oraReader.Close()
             oraReader = Nothing
 
         Catch ex As Exception
@@ -591,6 +593,8 @@ Partial Public Module modPC_PACK
                 oraReader.Read()
                 GetTypeOfDeliveryNo = oraReader("EXC_CODE")
             End If
+
+            oraReader.Close()
 
         Catch ex As Exception
             MsgBox(ex.ToString, MsgBoxStyle.Critical, strMsgBox_ErrorMsg)
