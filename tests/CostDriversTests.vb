@@ -22,17 +22,19 @@ Public Class CostDriversTests
 
                    ' An edit closed unsaved leaves the next Add in add mode.
                    Answering(Sub() f.cmdEdit.PerformClick(), Dialog(Of frmCostDrivers_1)(Sub(d) d.cmdClose.PerformClick()))
-                   Answering(Sub() f.cmdAdd.PerformClick(),
+                   ' Typed where the culture writes a decimal comma.
+                   InCulture("de-DE", Sub() Answering(Sub() f.cmdAdd.PerformClick(),
                              Dialog(Of frmCostDrivers_1)(Sub(d)
                                                              d.cboACTFLG.Text = "D"
                                                              d.txtDriverID.Text = "CPLX"
                                                              d.txtDriverName.Text = "Product complexity"
-                                                             d.txtDriverWeight.Text = "0.1"
+                                                             d.txtDriverWeight.Text = "0,1"
                                                              d.txtDriverRange.Text = "5"
                                                              d.cmdChangePass.PerformClick()
                                                          End Sub),
-                             Press(DialogResult.OK))
+                             Press(DialogResult.OK)))
                    Assert.Equal("Product complexity", Db.Scalar("SELECT driver_name FROM cost_drivers WHERE driver_id = 'CPLX' AND actflg = 'D'"))
+                   Assert.Equal(0.1D, Weight("CPLX"))
                    Assert.Equal("10", f.lblRowCount.Text)
                    f.chkViewAll.Checked = True
                    Assert.Equal("11", f.lblRowCount.Text)
@@ -64,7 +66,8 @@ Public Class CostDriversTests
                                                              d.cmdChangePass.PerformClick()
                                                          End Sub),
                              Press(DialogResult.OK))
-                   Assert.Equal(1, Db.Rows("SELECT 1 FROM cost_drivers WHERE driver_id = 'CPLX' AND driver_name = 'Complexity' AND driver_range = 3").Rows.Count)
+                   ' Its flag D is kept.
+                   Assert.Equal(1, Db.Rows("SELECT 1 FROM cost_drivers WHERE driver_id = 'CPLX' AND driver_name = 'Complexity' AND driver_range = 3 AND actflg = 'D'").Rows.Count)
                    Assert.False(m_IsEditMode)
 
                    f.dgvCostDriver.CurrentCell = f.dgvCostDriver("DRIVER_NAME", RowOf(f.dgvCostDriver, "DRIVER_ID", "CPLX"))
@@ -126,6 +129,30 @@ Public Class CostDriversTests
                    Answering(Sub() f.cmdSave.PerformClick(), Press(DialogResult.OK))
                    Assert.Equal(0.1D, Weight("ACAP"))
                    Assert.Equal(0.95D, CDec(Db.Scalar("SELECT SUM(driver_weight) FROM cost_drivers")))
+
+                   ' With the ratio on, a change is shared by the others' real total, 0.85 of 95%.
+                   f.chkAutoCalculate.Checked = True
+                   EditWeight(f, "ACAP", "0.2")
+                   Assert.Equal(0.132, CDbl(f.dgvCostDriver("DRIVER_WEIGHT", RowOf(f.dgvCostDriver, "DRIVER_ID", "PCAP")).Value), 6)
+                   Assert.Equal("95%", f.lblTotalWeight.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WithNoWeightOnTheOthersOrNoDriverLeftTheScreenStaysUsable()
+        UI.Run(Sub()
+                   Dim mdi As frmMDI = SignIn("ADMIN", "admin")
+                   ExecuteSQL("UPDATE cost_drivers SET driver_weight = 0 WHERE driver_id <> 'ACAP'", cnnPCPACK)
+                   Dim f As frmCostDrivers = Open(Of frmCostDrivers)(mdi, mdi.mnuCostDrivers)
+                   EditWeight(f, "ACAP", "0.5")
+                   Assert.Equal(0, CDbl(f.dgvCostDriver("DRIVER_WEIGHT", RowOf(f.dgvCostDriver, "DRIVER_ID", "AEXP")).Value))
+                   Assert.Equal("50%", f.lblTotalWeight.Text)
+
+                   ' With every driver gone the list empties, and Edit has nothing to open.
+                   ExecuteSQL("DELETE FROM cost_drivers", cnnPCPACK)
+                   f.chkViewAll.Checked = True
+                   Assert.Equal(0, f.dgvCostDriver.RowCount)
+                   Answering(Sub() f.cmdEdit.PerformClick())
                End Sub)
     End Sub
 
@@ -174,6 +201,12 @@ Public Class CostDriversTests
                    Dim t As DataTable = Db.Rows("SELECT const_name, const_value, crt_user FROM common_const ORDER BY const_name")
                    Assert.Equal({"NO_PROJECT_KNN 4 ADMIN", "THRESHOLD_EUCLIDEAN_DISTANCE 40 ADMIN", "THRESHOLD_SIMILARITY_FEATURE 60 ADMIN"},
                                 t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r(0), CDec(r(1)), r(2))).ToArray())
+
+                   ' Typed where the culture writes a decimal comma.
+                   f = Open(Of frmConstValue)(mdi, mdi.mnuConstValue)
+                   f.txtThreshold1.Text = "12,5"
+                   InCulture("de-DE", Sub() Answering(Sub() f.cmdSave.PerformClick(), Press(DialogResult.OK)))
+                   Assert.Equal(12.5D, CDec(Db.Scalar("SELECT const_value FROM common_const WHERE const_name = 'THRESHOLD_SIMILARITY_FEATURE'")))
                End Sub)
     End Sub
 End Class

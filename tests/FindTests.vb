@@ -37,6 +37,16 @@ Public Class FindTests
                    Find(f)
                    Assert.Equal("3", Ids(f.dgdPrjList))
                    Assert.Equal("1", f.lbNoPrj.Text)
+
+                   ' A sub-range from 0 is left out, and a group with no sub-range adds nothing:
+                   ' 6..7 medium screens (2, 6).
+                   f.chkPrjType.Checked = False
+                   f.NoSimpleFrom.Value = 0
+                   f.NoMediumFrom.Value = 6
+                   f.NoMediumTo.Value = 7
+                   f.chkFunction.Checked = True
+                   Find(f)
+                   Assert.Equal("2,6", Ids(f.dgdPrjList))
                End Sub)
     End Sub
 

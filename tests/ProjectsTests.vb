@@ -90,6 +90,12 @@ Public Class ProjectsTests
                    Assert.Equal(5, f.dgvProjectList.Rows.Count)
                    Assert.DoesNotContain(3, f.dgvProjectList.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("PROJECT_ID").Value)))
                    Assert.Equal(0, CInt(Db.Scalar("SELECT COUNT(*) FROM projects WHERE project_id = 3")))
+
+                   ' Deleting the last project leaves the list empty.
+                   ExecuteSQL("DELETE FROM projects WHERE project_id <> 1", cnnPCPACK)
+                   f.dgvProjectList.CurrentCell = f.dgvProjectList("PROJECT_NAME", 0)
+                   Answering(Sub() f.cmdDelete.PerformClick(), Press(DialogResult.Yes), Press(DialogResult.OK))
+                   Assert.Equal(0, f.dgvProjectList.Rows.Count)
                End Sub)
     End Sub
 

@@ -22,6 +22,11 @@ Public Class RightsTests
         GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + 2, 0)})
     End Sub
 
+    ''' <summary>Moves the grid's current row as the arrow key does.</summary>
+    Private Shared Sub PressKey(ByVal g As DataGridView, ByVal key As Keys)
+        GetType(DataGridView).GetMethod("ProcessDataGridViewKey", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New KeyEventArgs(key)})
+    End Sub
+
     <Fact>
     Public Sub AFunctionGrantedToAUserOpensForHimAndRemovedIsRefused()
         UI.Run(Sub()
@@ -81,6 +86,11 @@ Public Class RightsTests
                    Assert.Equal({"ADMIN"}, Ticked(f.dgvUser, "uname"))
                    ClickRow(f.dgvFunction, RowOf(f.dgvFunction, "menu_id", "frmConstValue"))
                    Assert.Equal({"ADMIN", "GUEST"}, Ticked(f.dgvUser, "uname"))
+                   ' Moved by the keyboard, the ticks follow the current function too.
+                   PressKey(f.dgvFunction, Keys.Down)
+                   Assert.Equal({"ADMIN"}, Ticked(f.dgvUser, "uname"))
+                   PressKey(f.dgvFunction, Keys.Up)
+                   Assert.Equal({"ADMIN", "GUEST"}, Ticked(f.dgvUser, "uname"))
 
                    f.dgvUser("chk", RowOf(f.dgvUser, "uname", "GUEST")).Value = False
                    Answering(Sub() f.cmdSave.PerformClick(), Press(DialogResult.OK))
@@ -99,7 +109,11 @@ Public Class RightsTests
         UI.Run(Sub()
                    Dim adminUsers As String = "SELECT swp_code FROM C009 WHERE uname = 'ADMIN' AND menu_id = 'frmUser' ORDER BY swp_code"
                    Dim mdi As frmMDI = SignIn("ADMIN", "admin")
+                   ExecuteSQL("INSERT INTO C016 (swp_code, srtord, swp_name) VALUES ('NEW', 3, 'New system')", cnnPCPACK)
                    Dim f As frmAssignUser = Open(Of frmAssignUser)(mdi, mdi.mnuAssignUser)
+                   ' A system with no function yet shows an empty list.
+                   f.cboSWP_Code.SelectedItem = "NEW"
+                   Assert.Equal(0, f.dgvFunction.RowCount)
                    f.cboSWP_Code.SelectedItem = "SYS"
                    Assert.Equal("frmUser", f.dgvFunction("menu_id", f.dgvFunction.CurrentRow.Index).Value)
                    Assert.Empty(Ticked(f.dgvUser, "uname"))

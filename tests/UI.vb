@@ -116,6 +116,17 @@ Public Module UI
         Return mdi
     End Function
 
+    ''' <summary>Runs action in the named culture, as the program runs for a user of that culture.</summary>
+    Public Sub InCulture(ByVal name As String, ByVal action As Action)
+        Dim old As Globalization.CultureInfo = Thread.CurrentThread.CurrentCulture
+        Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(name)
+        Try
+            action()
+        Finally
+            Thread.CurrentThread.CurrentCulture = old
+        End Try
+    End Sub
+
     ''' <summary>The index of the first grid row whose column holds value.</summary>
     Public Function RowOf(ByVal g As DataGridView, ByVal column As String, ByVal value As String) As Integer
         Return g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(column).Value) = value).Index

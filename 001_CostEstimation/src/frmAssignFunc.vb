@@ -37,6 +37,8 @@ Public Class frmAssignFunc
             dgvFunction.DataSource = ds.Tables(0)
             dgvFunction.AutoResizeColumns()
             lblRowCount.Text = ds.Tables(0).Rows.Count
+        Else
+            lblRowCount.Text = "0"
         End If
         strSQL = String.Format("SELECT menu_id, permitted FROM C009 WHERE uname ='{0}' AND swp_code = '{1}'", SqlText(cboUserName.Text), SqlText(cboSWP_Code.Text))
         Dim rdo As OracleDataReader = modCOMMON.GetOracleDataReader(strSQL, modCOMMON.cnnPCPACK)
@@ -47,6 +49,7 @@ Public Class frmAssignFunc
                 End If
             Next
         End While
+        rdo.Close()
         If vDisplay = True Then
             For i As Integer = dgvFunction.RowCount - 1 To 0 Step -1
                 ' Unticked rows go from the table: a bound grid can't hide its current row. Cells
@@ -92,7 +95,7 @@ Public Class frmAssignFunc
             modPC_PACK.ExecuteSQL(strSQL, modCOMMON.cnnPCPACK)
             For i As Integer = 0 To dgvFunction.RowCount - 1
                 If dgvFunction("chk", i).Value = True Then
-                    strSQL = String.Format("INSERT INTO C009 VALUES('A','{0}','{1}','{2}','Y','U10001','LAPTOP',SYSDATE,' ','0.0.0.0')", SqlText(cboUserName.Text), SqlText(cboSWP_Code.Text), dgvFunction("menu_id", i).Value)
+                    strSQL = String.Format("INSERT INTO C009 VALUES('A','{0}','{1}','{2}','Y','{3}','{4}',SYSDATE,' ','0.0.0.0')", SqlText(cboUserName.Text), SqlText(cboSWP_Code.Text), dgvFunction("menu_id", i).Value, SqlText(strUserName), SqlText(strWksName))
                     modPC_PACK.ExecuteSQL(strSQL, modCOMMON.cnnPCPACK)
                 End If
             Next
@@ -100,7 +103,7 @@ Public Class frmAssignFunc
             Me.Close()
 
         Catch ex As Exception
-            MsgBox("Error....", MsgBoxStyle.Critical, "Error")
+            MsgBox("Error...." & ex.Message, MsgBoxStyle.Critical, "Error")
         End Try
     End Sub
 End Class

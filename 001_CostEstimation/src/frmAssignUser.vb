@@ -44,6 +44,8 @@ Public Class frmAssignUser
             dgvFunction.DataSource = ds.Tables(0)
             dgvFunction.AutoResizeColumns()
             lblRowCount.Text = ds.Tables(0).Rows.Count
+        Else
+            lblRowCount.Text = "0"
         End If
 
         strSQL = "SELECT uname, fullname FROM users WHERE actflg = 'A' ORDER BY uname"
@@ -86,6 +88,8 @@ Public Class frmAssignUser
         Dim strSQL As String = ""
         Dim Rs As OracleDataReader
 
+        ' A system with no active functions leaves no function to read the rights of.
+        If Me.dgvFunction.CurrentRow Is Nothing Then Exit Sub
         strSQL = String.Format("SELECT t.uname, menu_id FROM C009 t, users t1 WHERE t.uname = t1.uname AND swp_code = '{0}' and menu_id = '{1}' and permitted = 'Y'", SqlText(Me.cboSWP_Code.Text), SqlText(Me.dgvFunction.Item("menu_id", Me.dgvFunction.CurrentRow.Index).Value))
         Rs = GetOracleDataReader(strSQL, cnnPCPACK)
         While Rs.Read
@@ -95,12 +99,14 @@ Public Class frmAssignUser
                 End If
             Next
         End While
+        Rs.Close()
     End Sub
     ''' <summary>
     ''' CheckRight only ever sets ticks to 1, so every tick is cleared first or ticks from the
-    ''' previous function would remain.
+    ''' previous function would remain. It runs whenever the current function changes, by mouse
+    ''' or keyboard.
     ''' </summary>
-    Private Sub dgvFunction_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgvFunction.MouseClick
+    Private Sub dgvFunction_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvFunction.CurrentCellChanged
         For i = 0 To Me.dgvUser.RowCount - 1
             Me.dgvUser.Item("chk", i).Value = 0
         Next
@@ -130,7 +136,7 @@ Public Class frmAssignUser
                         ' without inserting a duplicate grant.
                         strSQL = "SELECT 1 FROM dual"
                     Else
-                        strSQL = String.Format("INSERT INTO C009 VALUES('A','{0}','{1}','{2}','Y','U00000','LAPTOP',SYSDATE,' ','0.0.0.0')", SqlText(Me.dgvUser.Item("uname", i).Value), SqlText(Me.cboSWP_Code.Text), SqlText(Me.dgvFunction.Item("menu_id", Me.dgvFunction.CurrentRow.Index).Value))
+                        strSQL = String.Format("INSERT INTO C009 VALUES('A','{0}','{1}','{2}','Y','{3}','{4}',SYSDATE,' ','0.0.0.0')", SqlText(Me.dgvUser.Item("uname", i).Value), SqlText(Me.cboSWP_Code.Text), SqlText(Me.dgvFunction.Item("menu_id", Me.dgvFunction.CurrentRow.Index).Value), SqlText(strUserName), SqlText(strWksName))
                     End If
                     ExecuteSQL(strSQL, cnnPCPACK)
                 Else
@@ -140,7 +146,7 @@ Public Class frmAssignUser
             Next
             MsgBox("Process has been executed successful", MsgBoxStyle.Information, "Success")
         Catch ex As Exception
-            MsgBox("Error....", MsgBoxStyle.Critical, "Error")
+            MsgBox("Error...." & ex.Message, MsgBoxStyle.Critical, "Error")
         End Try
     End Sub
 End Class

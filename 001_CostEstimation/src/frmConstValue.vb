@@ -72,22 +72,22 @@ Public Class frmConstValue
 
         If IsExistedRecord("common_const", "const_name", "THRESHOLD_SIMILARITY_FEATURE", cnnPCPACK) Then
             sSQL = String.Format("UPDATE common_const SET const_value = {0} WHERE const_name ='THRESHOLD_SIMILARITY_FEATURE'", _
-                                 CDbl(txtThreshold1.Text.Trim))
+                                 CDbl(txtThreshold1.Text.Trim).ToString(System.Globalization.CultureInfo.InvariantCulture))
             ExecuteSQL(sSQL, cnnPCPACK)
         Else
             sSQL = String.Format("INSERT INTO common_const VALUES('THRESHOLD_SIMILARITY_FEATURE',{0},'{1}','{2}',SYSDATE)", _
-                                 CDbl(txtThreshold1.Text.Trim), _
+                                 CDbl(txtThreshold1.Text.Trim).ToString(System.Globalization.CultureInfo.InvariantCulture), _
                                  Replace(strUserName, "'", "''"), Replace(strWksName, "'", "''"))
             ExecuteSQL(sSQL, cnnPCPACK)
         End If
 
         If IsExistedRecord("common_const", "const_name", "THRESHOLD_EUCLIDEAN_DISTANCE", cnnPCPACK) Then
             sSQL = String.Format("UPDATE common_const SET const_value = {0} WHERE const_name ='THRESHOLD_EUCLIDEAN_DISTANCE'", _
-                                 CDbl(txtThreshold2.Text.Trim))
+                                 CDbl(txtThreshold2.Text.Trim).ToString(System.Globalization.CultureInfo.InvariantCulture))
             ExecuteSQL(sSQL, cnnPCPACK)
         Else
             sSQL = String.Format("INSERT INTO common_const VALUES('THRESHOLD_EUCLIDEAN_DISTANCE',{0},'{1}','{2}',SYSDATE)", _
-                                 CDbl(txtThreshold2.Text.Trim), _
+                                 CDbl(txtThreshold2.Text.Trim).ToString(System.Globalization.CultureInfo.InvariantCulture), _
                                  Replace(strUserName, "'", "''"), Replace(strWksName, "'", "''"))
             ExecuteSQL(sSQL, cnnPCPACK)
         End If
@@ -140,6 +140,7 @@ Public Class frmConstValue
         If CInt(txtNoCluster.Text.Trim) > rd.Item(0) Then
             ep.SetError(txtNoCluster, "k value is greater than number of projects in database!")
             IsValidEntry = False
+            rd.Close()
             Exit Function
         End If
         rd.Close()

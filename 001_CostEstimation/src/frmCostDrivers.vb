@@ -29,8 +29,8 @@ Public Class frmCostDrivers
         str_sql = str_sql & " ORDER BY driver_id ASC"
 
         ds = GetOracleDataset(str_sql, cnnPCPACK)
-        ' When the query returns no rows, the grid and both labels keep whatever the previous load
-        ' showed.
+        ' Unbinding first stops an empty result from leaving the previous rows on screen.
+        dgvCostDriver.DataSource = Nothing
         If ds.Tables(0).Rows.Count > 0 Then
             dgvCostDriver.DataSource = ds.Tables(0)
             lblRowCount.Text = ds.Tables(0).Rows.Count
@@ -38,6 +38,9 @@ Public Class frmCostDrivers
             chkAutoCalculate.Checked = True
             Call ControlColumn()
             lblTotalWeight.Text = CalculateTotalWeight() * 100 & "%"
+        Else
+            lblRowCount.Text = "0"
+            lblTotalWeight.Text = "0%"
         End If
     End Sub
 #End Region
@@ -57,8 +60,9 @@ Public Class frmCostDrivers
     End Sub
 
     Private Sub cmdEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEdit.Click
+        If dgvCostDriver.CurrentRow Is Nothing Then Exit Sub
         Dim frm As New frmCostDrivers_1
-        ' This needs a current row and reads the grid columns by their upper-case names.
+        ' This reads the grid columns by their upper-case names.
         frm.vActflg = dgvCostDriver.Item("ACTFLG", dgvCostDriver.CurrentRow.Index).Value
         frm.vDriverID = dgvCostDriver.Item("DRIVER_ID", dgvCostDriver.CurrentRow.Index).Value
         frm.vDriverName = dgvCostDriver.Item("DRIVER_NAME", dgvCostDriver.CurrentRow.Index).Value
@@ -163,7 +167,7 @@ ExitFunction:
         Dim str_sql As String = ""
 
         For iRecord As Integer = 0 To dgvCostDriver.RowCount - 1
-            str_sql = String.Format("UPDATE Cost_drivers SET driver_weight = {0} WHERE driver_id = '{1}'", CDbl(dgvCostDriver.Item("DRIVER_WEIGHT", iRecord).Value), Convert.ToString(dgvCostDriver.Item("DRIVER_ID", iRecord).Value).Replace("'", "''"))
+            str_sql = String.Format("UPDATE Cost_drivers SET driver_weight = {0} WHERE driver_id = '{1}'", CDbl(dgvCostDriver.Item("DRIVER_WEIGHT", iRecord).Value).ToString(System.Globalization.CultureInfo.InvariantCulture), Convert.ToString(dgvCostDriver.Item("DRIVER_ID", iRecord).Value).Replace("'", "''"))
             ExecuteSQL(str_sql, cnnPCPACK)
         Next
         ' A later refused edit goes back to what was saved here.
@@ -211,7 +215,8 @@ ExitFunction:
         vChangeRatio = Math.Round((vPreviousValue - dgvCostDriver.Item("DRIVER_WEIGHT", vPreviousRow).Value), 2)
 
         For iRecord = 0 To dgvCostDriver.RowCount - 1
-            If (Not iRecord = vPreviousRow) And vChangeRatio <> 0 Then
+            ' With no weight on the other rows there is nothing to share the change by.
+            If (Not iRecord = vPreviousRow) And vChangeRatio <> 0 And vPreviousTotalWeight <> 0 Then
                 vDriverWeight = dgvCostDriver.Item("DRIVER_WEIGHT", iRecord).Value
                 ' Each other row gets the change in proportion to its share of the previous total
                 ' of the other rows, with the share rounded to 2 places. For example, 0.35 out of
@@ -234,9 +239,7 @@ ExitFunction:
             vTotalWeight += CDbl(dgvCostDriver.Item("DRIVER_WEIGHT", iRecord).Value)
         Next
         If chkAutoCalculate.Checked = True Then
-            ' With auto-calculate on, the total is rounded to a whole number, so 0.98 shows as
-            ' 100%. The total check in IsValidEntry then only fails from 1.5 up.
-            Return Math.Round(vTotalWeight, 0)
+            Return Math.Round(vTotalWeight, 2)
         Else
             Return Math.Round(vTotalWeight, 2)
         End If

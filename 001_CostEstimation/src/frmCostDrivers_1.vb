@@ -85,9 +85,9 @@ Public Class frmCostDrivers_1
             Exit Sub
         End If
 
-        ' The duplicate check applies only when adding. AssignValue then refills the fields from
-        ' the v* fields.
-        If IsExistedRecord("cost_drivers", "driver_id", txtDriverID.Text.Trim, cnnPCPACK) And Not m_IsEditMode Then
+        ' The duplicate check applies when adding, and when an edit changes the ID. AssignValue then
+        ' refills the fields from the v* fields.
+        If IsExistedRecord("cost_drivers", "driver_id", txtDriverID.Text.Trim, cnnPCPACK) And (Not m_IsEditMode Or txtDriverID.Text.Trim <> vDriverID) Then
             MsgBox("This cost driver's ID has existed in database. Please check information!", MsgBoxStyle.Critical, "PC-PACK-CES")
             AssignValue()
             Exit Sub
@@ -96,11 +96,11 @@ Public Class frmCostDrivers_1
         If m_IsEditMode = True Then
             ' The WHERE clause uses vDriverID, the ID loaded when the form opened, so the row is
             ' still found if the ID text is changed.
-            strSQL = String.Format("UPDATE cost_drivers SET actflg = '{0}', driver_id = '{1}', driver_name = '{2}', description = '{3}', driver_weight = {4}, driver_range = {5} WHERE driver_id = '{6}'", SqlText(cboACTFLG.Text), SqlText(txtDriverID.Text.Trim), SqlText(txtDriverName.Text.Trim), SqlText(txtDescription.Text.Trim), CDbl(txtDriverWeight.Text.Trim), CInt(txtDriverRange.Text.Trim), SqlText(vDriverID))
+            strSQL = String.Format("UPDATE cost_drivers SET actflg = '{0}', driver_id = '{1}', driver_name = '{2}', description = '{3}', driver_weight = {4}, driver_range = {5} WHERE driver_id = '{6}'", SqlText(cboACTFLG.Text), SqlText(txtDriverID.Text.Trim), SqlText(txtDriverName.Text.Trim), SqlText(txtDescription.Text.Trim), CDbl(txtDriverWeight.Text.Trim).ToString(System.Globalization.CultureInfo.InvariantCulture), CInt(txtDriverRange.Text.Trim), SqlText(vDriverID))
         Else
             ' There is no column list, so values must match the table's column order: actflg,
             ' driver_id, driver_name, description, driver_weight, driver_range.
-            strSQL = String.Format("INSERT INTO cost_drivers VALUES ('{0}','{1}','{2}','{3}',{4},{5})", SqlText(cboACTFLG.Text), SqlText(txtDriverID.Text.Trim), SqlText(txtDriverName.Text.Trim), SqlText(txtDescription.Text.Trim), CDbl(txtDriverWeight.Text.Trim), CInt(txtDriverRange.Text.Trim))
+            strSQL = String.Format("INSERT INTO cost_drivers VALUES ('{0}','{1}','{2}','{3}',{4},{5})", SqlText(cboACTFLG.Text), SqlText(txtDriverID.Text.Trim), SqlText(txtDriverName.Text.Trim), SqlText(txtDescription.Text.Trim), CDbl(txtDriverWeight.Text.Trim).ToString(System.Globalization.CultureInfo.InvariantCulture), CInt(txtDriverRange.Text.Trim))
         End If
 
         '---Update data in database---
@@ -136,7 +136,7 @@ Public Class frmCostDrivers_1
         Me.Text = GetMenuName(Me.Name)
         If m_IsEditMode Then
             AssignValue()
-            cboACTFLG.SelectedIndex = 0
+            cboACTFLG.SelectedIndex = cboACTFLG.Properties.Items.IndexOf(vActflg)
             txtDriverWeight.Enabled = False
         End If
     End Sub

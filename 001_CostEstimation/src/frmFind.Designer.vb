@@ -457,7 +457,7 @@ Partial Class frmFind
         Me.NoHourFrom.BackColor = System.Drawing.Color.Cyan
         Me.NoHourFrom.Increment = New Decimal(New Integer() {50, 0, 0, 0})
         Me.NoHourFrom.Location = New System.Drawing.Point(430, 289)
-        Me.NoHourFrom.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        Me.NoHourFrom.Maximum = New Decimal(New Integer() {3000, 0, 0, 0})
         Me.NoHourFrom.Name = "NoHourFrom"
         Me.NoHourFrom.Size = New System.Drawing.Size(72, 20)
         Me.NoHourFrom.TabIndex = 27

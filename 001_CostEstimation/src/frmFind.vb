@@ -403,7 +403,8 @@ Public Class frmFind
     End Sub
 
     ''' <summary>
-    ''' Appends one condition per ticked group, in a fixed order, then ORDER BY last. The first
+    ''' Appends one condition per ticked group, in a fixed order, then ORDER BY last. A screen,
+    ''' function or report group with no sub-range written adds nothing. The first
     ''' condition gets " WHERE " and each later one gets " AND ". Values come from NumericUpDown
     ''' controls with no decimal places, so Convert.ToInt32 gives whole numbers.
     ''' </summary>
@@ -416,7 +417,7 @@ Public Class frmFind
             End If
         End If
 
-        If chkNoScr.Checked Then
+        If chkNoScr.Checked And ((NoSimpleFrom.Value > 0 And NoSimpleTo.Value > 0) Or (NoMediumFrom.Value > 0 And NoMediumTo.Value > 0) Or (NoComplexFrom.Value > 0 And NoComplexTo.Value > 0)) Then
             If strSQL <> strOrgSQL Then : strSQL += " AND "
             Else : strSQL += " WHERE "
             End If
@@ -425,9 +426,9 @@ Public Class frmFind
             If Convert.ToInt32(NoSimpleFrom.Value) > 0 And Convert.ToInt32(NoSimpleTo.Value) > 0 Then
                 strSQL += " scrs BETWEEN " & Convert.ToInt32(NoSimpleFrom.Value) & " AND " & Convert.ToInt32(NoSimpleTo.Value)
             End If
-            ' Medium gets no leading AND only when both simple values are 0. For example, simple
-            ' 0–0 and medium 2–5 give " WHERE  scrm BETWEEN 2 AND 5".
-            If Convert.ToInt32(NoMediumFrom.Value) > 0 And Convert.ToInt32(NoMediumTo.Value) > 0 And Convert.ToInt32(NoSimpleFrom.Value) = 0 And Convert.ToInt32(NoSimpleTo.Value) = 0 Then
+            ' Medium gets no leading AND only when no simple range was written. For example, simple
+            ' 0–3 and medium 2–5 give " WHERE  scrm BETWEEN 2 AND 5".
+            If Convert.ToInt32(NoMediumFrom.Value) > 0 And Convert.ToInt32(NoMediumTo.Value) > 0 And Not (NoSimpleFrom.Value > 0 And NoSimpleTo.Value > 0) Then
                 strSQL += " scrm BETWEEN " & Convert.ToInt32(NoMediumFrom.Value) & " AND " & Convert.ToInt32(NoMediumTo.Value)
             Else
                 If Convert.ToInt32(NoMediumFrom.Value) > 0 And Convert.ToInt32(NoMediumTo.Value) > 0 Then
@@ -435,10 +436,10 @@ Public Class frmFind
                 End If
             End If
 
-            ' Complex is written without AND only when both simple and both medium values are 0.
-            ' Otherwise it is joined with AND. The function and report groups below follow the
+            ' Complex is written without AND only when neither a simple nor a medium range was
+            ' written. Otherwise it is joined with AND. The function and report groups below follow the
             ' same pattern.
-            If Convert.ToInt32(NoComplexFrom.Value) > 0 And Convert.ToInt32(NoComplexTo.Value) > 0 And Convert.ToInt32(NoMediumFrom.Value) = 0 And Convert.ToInt32(NoMediumTo.Value) = 0 And Convert.ToInt32(NoSimpleFrom.Value) = 0 And Convert.ToInt32(NoSimpleTo.Value) = 0 Then
+            If Convert.ToInt32(NoComplexFrom.Value) > 0 And Convert.ToInt32(NoComplexTo.Value) > 0 And Not (NoMediumFrom.Value > 0 And NoMediumTo.Value > 0) And Not (NoSimpleFrom.Value > 0 And NoSimpleTo.Value > 0) Then
                 strSQL += " scrc BETWEEN " & Convert.ToInt32(NoComplexFrom.Value) & " AND " & Convert.ToInt32(NoComplexTo.Value)
             Else
                 If Convert.ToInt32(NoComplexFrom.Value) > 0 And Convert.ToInt32(NoComplexTo.Value) > 0 Then
@@ -448,7 +449,7 @@ Public Class frmFind
 
         End If
 
-        If chkFunction.Checked Then
+        If chkFunction.Checked And ((NoSimpleFunctFrom.Value > 0 And NoSimpleFunctTo.Value > 0) Or (NoMediumFunctFrom.Value > 0 And NoMediumFunctTo.Value > 0) Or (NoComplexFunctFrom.Value > 0 And NoComplexFunctTo.Value > 0)) Then
             If strSQL <> strOrgSQL Then : strSQL += " AND "
             Else : strSQL += " WHERE "
             End If
@@ -456,7 +457,7 @@ Public Class frmFind
             If Convert.ToInt32(NoSimpleFunctFrom.Value) > 0 And Convert.ToInt32(NoSimpleFunctTo.Value) > 0 Then
                 strSQL += " funcs BETWEEN " & Convert.ToInt32(NoSimpleFunctFrom.Value) & " AND " & Convert.ToInt32(NoSimpleFunctTo.Value)
             End If
-            If Convert.ToInt32(NoMediumFunctFrom.Value) > 0 And Convert.ToInt32(NoMediumFunctTo.Value) > 0 And Convert.ToInt32(NoSimpleFunctFrom.Value) = 0 And Convert.ToInt32(NoSimpleFunctTo.Value) = 0 Then
+            If Convert.ToInt32(NoMediumFunctFrom.Value) > 0 And Convert.ToInt32(NoMediumFunctTo.Value) > 0 And Not (NoSimpleFunctFrom.Value > 0 And NoSimpleFunctTo.Value > 0) Then
                 strSQL += " funcm BETWEEN " & Convert.ToInt32(NoMediumFunctFrom.Value) & " AND " & Convert.ToInt32(NoMediumFunctTo.Value)
             Else
                 If Convert.ToInt32(NoMediumFunctFrom.Value) > 0 And Convert.ToInt32(NoMediumFunctTo.Value) > 0 Then
@@ -464,7 +465,7 @@ Public Class frmFind
                 End If
             End If
 
-            If Convert.ToInt32(NoComplexFunctFrom.Value) > 0 And Convert.ToInt32(NoComplexFunctTo.Value) > 0 And Convert.ToInt32(NoMediumFunctFrom.Value) = 0 And Convert.ToInt32(NoMediumFunctTo.Value) = 0 And Convert.ToInt32(NoSimpleFunctFrom.Value) = 0 And Convert.ToInt32(NoSimpleFunctTo.Value) = 0 Then
+            If Convert.ToInt32(NoComplexFunctFrom.Value) > 0 And Convert.ToInt32(NoComplexFunctTo.Value) > 0 And Not (NoMediumFunctFrom.Value > 0 And NoMediumFunctTo.Value > 0) And Not (NoSimpleFunctFrom.Value > 0 And NoSimpleFunctTo.Value > 0) Then
                 strSQL += " funcc BETWEEN " & Convert.ToInt32(NoComplexFunctFrom.Value) & " AND " & Convert.ToInt32(NoComplexFunctTo.Value)
             Else
                 If Convert.ToInt32(NoComplexFunctFrom.Value) > 0 And Convert.ToInt32(NoComplexFunctTo.Value) > 0 Then
@@ -474,7 +475,7 @@ Public Class frmFind
 
         End If
 
-        If chkReport.Checked Then
+        If chkReport.Checked And ((NoSimpleRptFrom.Value > 0 And NoSimpleRptTo.Value > 0) Or (NoMediumRptFrom.Value > 0 And NoMediumRptTo.Value > 0) Or (NoComplexRptFrom.Value > 0 And NoComplexRptTo.Value > 0)) Then
             If strSQL <> strOrgSQL Then : strSQL += " AND "
             Else : strSQL += " WHERE "
             End If
@@ -482,7 +483,7 @@ Public Class frmFind
             If Convert.ToInt32(NoSimpleRptFrom.Value) > 0 And Convert.ToInt32(NoSimpleRptTo.Value) > 0 Then
                 strSQL += " rpts BETWEEN " & Convert.ToInt32(NoSimpleRptFrom.Value) & " AND " & Convert.ToInt32(NoSimpleRptTo.Value)
             End If
-            If Convert.ToInt32(NoMediumRptFrom.Value) > 0 And Convert.ToInt32(NoMediumRptTo.Value) > 0 And Convert.ToInt32(NoSimpleRptFrom.Value) = 0 And Convert.ToInt32(NoSimpleRptTo.Value) = 0 Then
+            If Convert.ToInt32(NoMediumRptFrom.Value) > 0 And Convert.ToInt32(NoMediumRptTo.Value) > 0 And Not (NoSimpleRptFrom.Value > 0 And NoSimpleRptTo.Value > 0) Then
                 strSQL += " rptm BETWEEN " & Convert.ToInt32(NoMediumRptFrom.Value) & " AND " & Convert.ToInt32(NoMediumRptTo.Value)
             Else
                 If Convert.ToInt32(NoMediumRptFrom.Value) > 0 And Convert.ToInt32(NoMediumRptTo.Value) > 0 Then
@@ -490,7 +491,7 @@ Public Class frmFind
                 End If
             End If
 
-            If Convert.ToInt32(NoComplexRptFrom.Value) > 0 And Convert.ToInt32(NoComplexRptTo.Value) > 0 And Convert.ToInt32(NoMediumRptFrom.Value) = 0 And Convert.ToInt32(NoMediumRptTo.Value) = 0 And Convert.ToInt32(NoSimpleRptFrom.Value) = 0 And Convert.ToInt32(NoSimpleRptTo.Value) = 0 Then
+            If Convert.ToInt32(NoComplexRptFrom.Value) > 0 And Convert.ToInt32(NoComplexRptTo.Value) > 0 And Not (NoMediumRptFrom.Value > 0 And NoMediumRptTo.Value > 0) And Not (NoSimpleRptFrom.Value > 0 And NoSimpleRptTo.Value > 0) Then
                 strSQL += " rptc BETWEEN " & Convert.ToInt32(NoComplexRptFrom.Value) & " AND " & Convert.ToInt32(NoComplexRptTo.Value)
             Else
                 If Convert.ToInt32(NoComplexRptFrom.Value) > 0 And Convert.ToInt32(NoComplexRptTo.Value) > 0 Then
@@ -614,17 +615,19 @@ Public Class frmFind
             If chkFindEstimatedProj.Checked Then
                 rpt = New rptEstimatedProject()
             Else
-                rpt.FileName = "D:\SymeLor\Luan van\SourceCode\CostEstimation\CostEstimation\RPT\rptProject.rpt"
+                rpt.FileName = IO.Path.Combine(Application.StartupPath, "RPT", "rptProject.rpt")
             End If
             ' The report prints the table from the most recent Find, not the current grid
             ' contents.
             rpt.SetDataSource(ds.Tables(0))
             f.crv.ReportSource = rpt
             f.ShowDialog()
+            rpt.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error...")
         End Try
         ' This sits outside the Try, so the cursor is restored after an error message as well.
+        f.Dispose()
         Me.Cursor = Cursors.Default
     End Sub
 End Class

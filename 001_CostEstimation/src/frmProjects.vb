@@ -9,10 +9,12 @@ Public Class frmProjects
             Dim frmIP As New frmImportProject
             ' The list reloads after the import dialog closes, however it was closed.
             frmIP.ShowDialog(Me)
+            frmIP.Dispose()
             Call GetData()
         Else
             Dim frm As New frmProjects_1
             frm.ShowDialog(Me)
+            frm.Dispose()
             Call GetData()
         End If
     End Sub
@@ -27,11 +29,14 @@ Public Class frmProjects
     Private Sub GetData()
         Dim strSql As String = "SELECT * FROM Projects ORDER BY project_id ASC"
         ds = GetOracleDataset(strSql, cnnPCPACK)
-        ' With no rows, the grid and the count label keep whatever they showed before.
+        ' Unbinding first stops an empty result from leaving the previous rows on screen.
+        dgvProjectList.DataSource = Nothing
         If ds.Tables(0).Rows.Count > 0 Then
             dgvProjectList.DataSource = ds.Tables(0)
             dgvProjectList.AutoResizeColumns()
             lblRowCount.Text = ds.Tables(0).Rows.Count
+        Else
+            lblRowCount.Text = "0"
         End If
     End Sub
 
@@ -99,6 +104,7 @@ Public Class frmProjects
         ' ShowDialog blocks, so the list reloads only after the editor closes, whether or not
         ' anything was saved.
         frm.ShowDialog(Me)
+        frm.Dispose()
         Call GetData()
     End Sub
 

@@ -339,6 +339,7 @@ Module modCOMMON
             End If
             drTemp.Close()
         Catch ex As Exception
+            If Not IsNothing(drTemp) Then drTemp.Close()
             MsgBox(ex.ToString(), MsgBoxStyle.Critical, strMsgBox_ErrorMsg)
         End Try
         drOrd = Nothing
@@ -418,6 +419,7 @@ Module modCOMMON
         End Try
 
         ' create instance of Excel
+        Dim dtStart As Date = Now
         Dim excelApp = CreateObject("Excel.Application")
 
         'If object is nothing, then display message and exit
@@ -465,6 +467,7 @@ Module modCOMMON
 
                 End With
                 ' clean up instance of application object
+                excelApp.Quit()
                 System.Runtime.InteropServices.Marshal.ReleaseComObject(excelApp)
                 excelApp = Nothing
                 MsgBox("Dữ liệu đã được xuất ra file '" + strFileName + "'", MsgBoxStyle.Information)
@@ -476,10 +479,10 @@ Module modCOMMON
             Dim myProcesses() As Process
             Dim myProcess As Process
 
-            ' Ends every running process named EXCEL, including ones this routine did not start.
+            ' Ends only the EXCEL processes started since this routine created its own instance.
             myProcesses = Process.GetProcessesByName("EXCEL")
             For Each myProcess In myProcesses
-                myProcess.Kill()
+                If myProcess.StartTime >= dtStart Then myProcess.Kill()
             Next
         End If
 
