@@ -85,11 +85,11 @@ Public Class frmCostDrivers_1
             Exit Sub
         End If
 
-        ' The duplicate check applies when adding, and when an edit changes the ID. AssignValue then
-        ' refills the fields from the v* fields.
+        ' The duplicate check applies when adding, and when an edit changes the ID. An edit then
+        ' gets back the loaded v* fields; when adding, what was typed stays to be corrected.
         If IsExistedRecord("cost_drivers", "driver_id", txtDriverID.Text.Trim, cnnPCPACK) And (Not m_IsEditMode Or txtDriverID.Text.Trim <> vDriverID) Then
             MsgBox("This cost driver's ID has existed in database. Please check information!", MsgBoxStyle.Critical, "PC-PACK-CES")
-            AssignValue()
+            If m_IsEditMode Then AssignValue()
             Exit Sub
         End If
 
