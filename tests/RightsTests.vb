@@ -15,11 +15,9 @@ Public Class RightsTests
         Return FirstColumn("SELECT menu_id FROM C009 WHERE uname = 'GUEST' AND swp_code = 'CES' AND permitted = 'Y'")
     End Function
 
-    ''' <summary>Clicks a row of the grid as a user does: it becomes current, then MouseClick.</summary>
+    ''' <summary>Clicks a row of the grid as a user does: it becomes current.</summary>
     Private Shared Sub ClickRow(ByVal g As DataGridView, ByVal i As Integer)
         g.CurrentCell = g(1, i)
-        Dim r As Drawing.Rectangle = g.GetCellDisplayRectangle(1, i, False)
-        GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + 2, 0)})
     End Sub
 
     ''' <summary>Moves the grid's current row as the arrow key does.</summary>

@@ -238,11 +238,7 @@ ExitFunction:
         For iRecord As Integer = 0 To dgvCostDriver.RowCount - 1
             vTotalWeight += CDbl(dgvCostDriver.Item("DRIVER_WEIGHT", iRecord).Value)
         Next
-        If chkAutoCalculate.Checked = True Then
-            Return Math.Round(vTotalWeight, 2)
-        Else
-            Return Math.Round(vTotalWeight, 2)
-        End If
+        Return Math.Round(vTotalWeight, 2)
     End Function
 #End Region
 
