@@ -30,7 +30,7 @@ Public Class CostDriversTests
                                                              d.txtDriverName.Text = "Product complexity"
                                                              d.txtDriverWeight.Text = "0,1"
                                                              d.txtDriverRange.Text = "5"
-                                                             d.cmdChangePass.PerformClick()
+                                                             d.cmdSave.PerformClick()
                                                          End Sub),
                              Press(DialogResult.OK)))
                    Assert.Equal("Product complexity", Db.Scalar("SELECT driver_name FROM cost_drivers WHERE driver_id = 'CPLX' AND actflg = 'D'"))
@@ -47,7 +47,7 @@ Public Class CostDriversTests
                                                              d.txtDriverName.Text = "Again"
                                                              d.txtDriverWeight.Text = "0"
                                                              d.txtDriverRange.Text = "5"
-                                                             d.cmdChangePass.PerformClick()
+                                                             d.cmdSave.PerformClick()
                                                          End Sub),
                              Press(DialogResult.OK))
                    Assert.Contains("existed", Messages(1))
@@ -60,10 +60,10 @@ Public Class CostDriversTests
                                                              Assert.False(d.txtDriverWeight.Enabled)
                                                              d.txtDriverName.Text = "Complexity"
                                                              d.txtDriverRange.Text = "x"
-                                                             d.cmdChangePass.PerformClick()
+                                                             d.cmdSave.PerformClick()
                                                              Assert.Contains("number", d.ep.GetError(d.txtDriverRange))
                                                              d.txtDriverRange.Text = "3"
-                                                             d.cmdChangePass.PerformClick()
+                                                             d.cmdSave.PerformClick()
                                                          End Sub),
                              Press(DialogResult.OK))
                    ' Its flag D is kept.

@@ -25,7 +25,7 @@ Partial Class frmCostDrivers_1
         Me.components = New System.ComponentModel.Container
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmCostDrivers_1))
         Me.cmdClose = New DevExpress.XtraEditors.SimpleButton
-        Me.cmdChangePass = New DevExpress.XtraEditors.SimpleButton
+        Me.cmdSave = New DevExpress.XtraEditors.SimpleButton
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
         Me.txtDriverRange = New DevExpress.XtraEditors.TextEdit
         Me.Label6 = New System.Windows.Forms.Label
@@ -58,13 +58,13 @@ Partial Class frmCostDrivers_1
         Me.cmdClose.TabIndex = 12
         Me.cmdClose.Text = "&Close"
         '
-        'cmdChangePass
+        'cmdSave
         '
-        Me.cmdChangePass.Location = New System.Drawing.Point(211, 185)
-        Me.cmdChangePass.Name = "cmdChangePass"
-        Me.cmdChangePass.Size = New System.Drawing.Size(87, 24)
-        Me.cmdChangePass.TabIndex = 11
-        Me.cmdChangePass.Text = "&Save"
+        Me.cmdSave.Location = New System.Drawing.Point(211, 185)
+        Me.cmdSave.Name = "cmdSave"
+        Me.cmdSave.Size = New System.Drawing.Size(87, 24)
+        Me.cmdSave.TabIndex = 11
+        Me.cmdSave.Text = "&Save"
         '
         'GroupBox1
         '
@@ -215,7 +215,7 @@ Partial Class frmCostDrivers_1
         Me.ClientSize = New System.Drawing.Size(393, 219)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.cmdClose)
-        Me.Controls.Add(Me.cmdChangePass)
+        Me.Controls.Add(Me.cmdSave)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "frmCostDrivers_1"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
@@ -233,7 +233,7 @@ Partial Class frmCostDrivers_1
 
     End Sub
     Friend WithEvents cmdClose As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents cmdChangePass As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdSave As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents txtDescription As DevExpress.XtraEditors.TextEdit
     Friend WithEvents txtDriverName As DevExpress.XtraEditors.TextEdit

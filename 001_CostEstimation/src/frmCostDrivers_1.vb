@@ -77,7 +77,7 @@ Public Class frmCostDrivers_1
         Return value.Replace("'", "''")
     End Function
 
-    Private Sub cmdChangePass_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdChangePass.Click
+    Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         Dim strSQL As String
 
         '---Check information---
@@ -130,7 +130,7 @@ Public Class frmCostDrivers_1
     End Sub
 
     Private Sub frmCostDrivers_1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        Me.AcceptButton = cmdChangePass
+        Me.AcceptButton = cmdSave
         Me.CancelButton = cmdClose
 
         Me.Text = GetMenuName(Me.Name)
