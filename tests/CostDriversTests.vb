@@ -161,13 +161,13 @@ Public Class CostDriversTests
         UI.Run(Sub()
                    Dim mdi As frmMDI = SignIn("ADMIN", "admin")
                    Dim f As frmConstValue = Open(Of frmConstValue)(mdi, mdi.mnuConstValue)
-                   Assert.Equal({"3", "70", "30"}, {f.txtNoCluster.Text, f.txtThreshold1.Text, f.txtThreshold2.Text})
+                   Assert.Equal({"3", "70", "30"}, {f.txtNoProjectKNN.Text, f.txtThreshold1.Text, f.txtThreshold2.Text})
 
                    ' k may not pass the 6 projects; a threshold must lie strictly between 0 and 100.
-                   f.txtNoCluster.Text = "7"
+                   f.txtNoProjectKNN.Text = "7"
                    f.cmdSave.PerformClick()
-                   Assert.Contains("greater than number of projects", f.ep.GetError(f.txtNoCluster))
-                   f.txtNoCluster.Text = "6"
+                   Assert.Contains("greater than number of projects", f.ep.GetError(f.txtNoProjectKNN))
+                   f.txtNoProjectKNN.Text = "6"
                    f.txtThreshold1.Text = "100"
                    f.cmdSave.PerformClick()
                    Assert.Contains("invalid", f.ep.GetError(f.txtThreshold1))
@@ -179,11 +179,11 @@ Public Class CostDriversTests
                    Assert.Contains("invalid", f.ep.GetError(f.txtThreshold2))
                    ' A later failure on k clears the threshold's mark.
                    f.txtThreshold2.Text = "0.5"
-                   f.txtNoCluster.Text = "0"
+                   f.txtNoProjectKNN.Text = "0"
                    f.cmdSave.PerformClick()
-                   Assert.Contains("not valid", f.ep.GetError(f.txtNoCluster))
+                   Assert.Contains("not valid", f.ep.GetError(f.txtNoProjectKNN))
                    Assert.Equal("", f.ep.GetError(f.txtThreshold2))
-                   f.txtNoCluster.Text = "6"
+                   f.txtNoProjectKNN.Text = "6"
                    Answering(Sub() f.cmdSave.PerformClick(), Press(DialogResult.OK))
                    Assert.False(f.Visible)
                    Assert.Equal(6D, CDec(Db.Scalar("SELECT const_value FROM common_const WHERE const_name = 'NO_PROJECT_KNN'")))
@@ -193,8 +193,8 @@ Public Class CostDriversTests
                    ' Without the rows the form shows 0 and inserts them.
                    ExecuteSQL("DELETE FROM common_const", cnnPCPACK)
                    f = Open(Of frmConstValue)(mdi, mdi.mnuConstValue)
-                   Assert.Equal("0", f.txtNoCluster.Text)
-                   f.txtNoCluster.Text = "4"
+                   Assert.Equal("0", f.txtNoProjectKNN.Text)
+                   f.txtNoProjectKNN.Text = "4"
                    f.txtThreshold1.Text = "60"
                    f.txtThreshold2.Text = "40"
                    Answering(Sub() f.cmdSave.PerformClick(), Press(DialogResult.OK))

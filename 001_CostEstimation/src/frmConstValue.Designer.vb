@@ -27,7 +27,7 @@ Partial Class frmConstValue
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
         Me.txtThreshold2 = New DevExpress.XtraEditors.TextEdit
         Me.Label3 = New System.Windows.Forms.Label
-        Me.txtNoCluster = New DevExpress.XtraEditors.TextEdit
+        Me.txtNoProjectKNN = New DevExpress.XtraEditors.TextEdit
         Me.txtThreshold1 = New DevExpress.XtraEditors.TextEdit
         Me.Label2 = New System.Windows.Forms.Label
         Me.Label1 = New System.Windows.Forms.Label
@@ -36,7 +36,7 @@ Partial Class frmConstValue
         Me.ep = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.GroupBox1.SuspendLayout()
         CType(Me.txtThreshold2.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.txtNoCluster.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtNoProjectKNN.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.txtThreshold1.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ep, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -45,7 +45,7 @@ Partial Class frmConstValue
         '
         Me.GroupBox1.Controls.Add(Me.txtThreshold2)
         Me.GroupBox1.Controls.Add(Me.Label3)
-        Me.GroupBox1.Controls.Add(Me.txtNoCluster)
+        Me.GroupBox1.Controls.Add(Me.txtNoProjectKNN)
         Me.GroupBox1.Controls.Add(Me.txtThreshold1)
         Me.GroupBox1.Controls.Add(Me.Label2)
         Me.GroupBox1.Controls.Add(Me.Label1)
@@ -76,17 +76,17 @@ Partial Class frmConstValue
         Me.Label3.TabIndex = 19
         Me.Label3.Text = "Threshold for Euclidean distance method"
         '
-        'txtNoCluster
+        'txtNoProjectKNN
         '
-        Me.txtNoCluster.Location = New System.Drawing.Point(219, 21)
-        Me.txtNoCluster.Name = "txtNoCluster"
-        Me.txtNoCluster.Properties.Appearance.BackColor = System.Drawing.Color.Yellow
-        Me.txtNoCluster.Properties.Appearance.Options.UseBackColor = True
-        Me.txtNoCluster.Properties.Appearance.Options.UseTextOptions = True
-        Me.txtNoCluster.Properties.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
-        Me.txtNoCluster.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtNoCluster.Size = New System.Drawing.Size(49, 20)
-        Me.txtNoCluster.TabIndex = 0
+        Me.txtNoProjectKNN.Location = New System.Drawing.Point(219, 21)
+        Me.txtNoProjectKNN.Name = "txtNoProjectKNN"
+        Me.txtNoProjectKNN.Properties.Appearance.BackColor = System.Drawing.Color.Yellow
+        Me.txtNoProjectKNN.Properties.Appearance.Options.UseBackColor = True
+        Me.txtNoProjectKNN.Properties.Appearance.Options.UseTextOptions = True
+        Me.txtNoProjectKNN.Properties.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
+        Me.txtNoProjectKNN.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.txtNoProjectKNN.Size = New System.Drawing.Size(49, 20)
+        Me.txtNoProjectKNN.TabIndex = 0
         '
         'txtThreshold1
         '
@@ -154,7 +154,7 @@ Partial Class frmConstValue
         Me.GroupBox1.ResumeLayout(False)
         Me.GroupBox1.PerformLayout()
         CType(Me.txtThreshold2.Properties, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.txtNoCluster.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtNoProjectKNN.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtThreshold1.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ep, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
@@ -164,7 +164,7 @@ Partial Class frmConstValue
     Friend WithEvents txtThreshold1 As DevExpress.XtraEditors.TextEdit
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents txtNoCluster As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtNoProjectKNN As DevExpress.XtraEditors.TextEdit
     Friend WithEvents cmdClose As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents cmdSave As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents ep As System.Windows.Forms.ErrorProvider

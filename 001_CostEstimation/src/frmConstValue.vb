@@ -20,9 +20,9 @@ Public Class frmConstValue
         ' a real value before saving.
         If rd.HasRows = True Then
             rd.Read()
-            txtNoCluster.Text = rd.Item("const_value").ToString
+            txtNoProjectKNN.Text = rd.Item("const_value").ToString
         Else
-            txtNoCluster.Text = "0"
+            txtNoProjectKNN.Text = "0"
         End If
         rd.Close()
 
@@ -59,13 +59,13 @@ Public Class frmConstValue
         ' the table's column order.
         If IsExistedRecord("common_const", "const_name", "NO_PROJECT_KNN", cnnPCPACK) Then
             sSQL = String.Format("UPDATE common_const SET const_value = {0} WHERE const_name ='NO_PROJECT_KNN'", _
-                                 CInt(txtNoCluster.Text.Trim))
+                                 CInt(txtNoProjectKNN.Text.Trim))
             ExecuteSQL(sSQL, cnnPCPACK)
         Else
             ' Single quotes in the user and workstation names are doubled so they stay inside the
             ' SQL string literals.
             sSQL = String.Format("INSERT INTO common_const VALUES('NO_PROJECT_KNN',{0},'{1}','{2}',SYSDATE)", _
-                                 CInt(txtNoCluster.Text.Trim), _
+                                 CInt(txtNoProjectKNN.Text.Trim), _
                                  Replace(strUserName, "'", "''"), Replace(strWksName, "'", "''"))
             ExecuteSQL(sSQL, cnnPCPACK)
         End If
@@ -108,12 +108,12 @@ Public Class frmConstValue
         Dim rd As OracleDataReader
 
         IsValidEntry = True
-        ep.SetError(txtNoCluster, "")
+        ep.SetError(txtNoProjectKNN, "")
         ep.SetError(txtThreshold1, "")
         ep.SetError(txtThreshold2, "")
 
-        If txtNoCluster.Text.Trim = "" Then
-            ep.SetError(txtNoCluster, "You have to input k value for K-Nearest Neighbor method!")
+        If txtNoProjectKNN.Text.Trim = "" Then
+            ep.SetError(txtNoProjectKNN, "You have to input k value for K-Nearest Neighbor method!")
             IsValidEntry = False
             Exit Function
         ElseIf txtThreshold1.Text.Trim = "" Then
@@ -126,8 +126,8 @@ Public Class frmConstValue
             Exit Function
         End If
 
-        If CInt(txtNoCluster.Text.Trim) <= 0 Then
-            ep.SetError(txtNoCluster, "k value is not valid!")
+        If CInt(txtNoProjectKNN.Text.Trim) <= 0 Then
+            ep.SetError(txtNoProjectKNN, "k value is not valid!")
             IsValidEntry = False
             Exit Function
         End If
@@ -137,8 +137,8 @@ Public Class frmConstValue
         sSQL = "SELECT COUNT(*) FROM PROJECTS"
         rd = GetOracleDataReader(sSQL, cnnPCPACK)
         rd.Read()
-        If CInt(txtNoCluster.Text.Trim) > rd.Item(0) Then
-            ep.SetError(txtNoCluster, "k value is greater than number of projects in database!")
+        If CInt(txtNoProjectKNN.Text.Trim) > rd.Item(0) Then
+            ep.SetError(txtNoProjectKNN, "k value is greater than number of projects in database!")
             IsValidEntry = False
             rd.Close()
             Exit Function
