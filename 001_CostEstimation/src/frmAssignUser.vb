@@ -32,7 +32,6 @@ Public Class frmAssignUser
     Private Sub GetData()
         Dim strSQL As String = ""
         Dim i As Integer = 0
-        Dim Rs As OracleDataReader
         Dim iCounter As Integer = 0
 
         strSQL = String.Format("SELECT menu_id, menu_name FROM C008 WHERE actflg = 'A' AND swp_code ='{0}' ORDER BY menu_name", SqlText(Me.cboSWP_Code.Text))

@@ -397,7 +397,6 @@ Module modCOMMON
         Catch ex As Exception
             MsgBox(ex.ToString(), MsgBoxStyle.Critical, strMsgBox_ErrorMsg)
         End Try
-        GetOracleDataReader = GetOracleDataReader
     End Function
     ''' <summary>Purpose:  Export dataset records to Excel.</summary>
     ''' <param name="ds">DataSet of data to be stored to Excel</param>

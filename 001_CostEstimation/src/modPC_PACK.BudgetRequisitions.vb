@@ -12,7 +12,6 @@ Partial Module modPC_PACK
     ''' </summary>
     Public Function GenerateSequence() As String
         Dim strMsg As String = ""
-        Dim oraSQLCmnd As OracleCommand
         Dim strSQLCollection As New ArrayList
         ' Single quotes are doubled so that a user or workstation name containing an apostrophe
         ' stays inside its SQL string literal.

@@ -275,15 +275,15 @@ Partial Public Module modPC_PACK
 	
     Public Function IsExistedRecord(ByVal Table_Name As String, ByVal Field_name() As Object, ByVal Value() As Object, ByVal v_connection As OracleConnection) As Boolean
         IsExistedRecord = False
-        Dim ar As String = ""
+        Dim strWhere As String = ""
         Dim st As Integer
         Dim rs As OracleDataReader = Nothing
         For st = 0 To UBound(Field_name)
-            ar &= Field_name(st) & "='" & Replace("" & Value(st), "'", "''") & "' AND "
+            strWhere &= Field_name(st) & "='" & Replace("" & Value(st), "'", "''") & "' AND "
         Next
-        ar = ar.Remove(ar.Length - 4)
+        strWhere = strWhere.Remove(strWhere.Length - 4)
         Try
-            strSQL = "SELECT 'X' FROM " & Table_Name & " WHERE " & ar
+            strSQL = "SELECT 'X' FROM " & Table_Name & " WHERE " & strWhere
             rs = GetOracleDataReader(strSQL, v_connection)
             If rs.HasRows Then
                 IsExistedRecord = True
@@ -301,15 +301,15 @@ Partial Public Module modPC_PACK
 
     Public Function IsExistedRecord(ByVal Table_Name As String, ByVal Field_name() As Object, ByVal Value() As Object, ByVal t_cmd As OracleCommand) As Boolean
         IsExistedRecord = False
-        Dim ar As String = ""
+        Dim strWhere As String = ""
         Dim st As Integer
         Dim rs As OracleDataReader = Nothing
         For st = 0 To UBound(Field_name)
-            ar &= Field_name(st) & "='" & Replace("" & Value(st), "'", "''") & "' AND "
+            strWhere &= Field_name(st) & "='" & Replace("" & Value(st), "'", "''") & "' AND "
         Next
-        ar = ar.Remove(ar.Length - 4)
+        strWhere = strWhere.Remove(strWhere.Length - 4)
         Try
-            strSQL = "SELECT 'X' FROM " & Table_Name & " WHERE " & ar
+            strSQL = "SELECT 'X' FROM " & Table_Name & " WHERE " & strWhere
             t_cmd.CommandText = strSQL
             rs = t_cmd.ExecuteReader
             If rs.HasRows Then

@@ -373,28 +373,22 @@ Partial Module modPC_PACK
     Public Function DateValidate(ByVal pres_date As String) As Boolean
         Dim dd, mm, yy As String   'store day/month/year
         Dim s(3) As String   'store 3 part of the input date
-        Dim pd As String   'store the input date
         Dim d As Date      'store the date after convert to date format
-        Dim yyyy As String
-        Dim m As String
         'Check valid length
         If (Len(Trim(pres_date)) = 0) Or (pres_date.Length > 10) Then Return False
         'Check valid date format
         Dim posfir As Integer = InStr(1, Trim(pres_date), "/")
         If InStr(posfir + 1, Trim(pres_date), "/") = 0 Then pres_date = "" : Return False 'Stop if second "/" not exist
         Try
-            pd = Trim(pres_date)
-            s = pd.Split(CChar("/"))
+            s = Trim(pres_date).Split(CChar("/"))
             dd = s(0)
             mm = s(1)
             yy = s(2)
             If Not NumCheck(dd) Then Return False
             If Not NumCheck(mm) Then Return False
             If Not NumCheck(yy) Then Return False
-            yyyy = yy
-            m = dd
             If CInt(mm) > 12 Then Return False
-            d = New Date(CInt(yyyy), CInt(mm), CInt(m))
+            d = New Date(CInt(yy), CInt(mm), CInt(dd))
             If d > Today Then
                 pres_date = ""
                 Return False

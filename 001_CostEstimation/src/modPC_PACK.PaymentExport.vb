@@ -12,7 +12,7 @@ Imports Microsoft.Office.Interop
 Partial Public Module modPC_PACK
     Public Sub GPU_ExportInvalidPaymentData()
         Dim dlgSave As New SaveFileDialog
-        Dim swReader As IO.StreamWriter
+        Dim swWriter As IO.StreamWriter
         Dim drwResult As OracleClient.OracleDataReader
         Dim cmdPCPACK As OracleClient.OracleCommand
 
@@ -23,8 +23,8 @@ Partial Public Module modPC_PACK
             If dlgSave.ShowDialog = Windows.Forms.DialogResult.OK AndAlso dlgSave.FileName <> "" Then
                 ' UnicodeEncoding writes UTF-16 with a byte order mark, which keeps the Vietnamese
                 ' header and names readable.
-                swReader = New IO.StreamWriter(dlgSave.FileName, False, New System.Text.UnicodeEncoding())
-                swReader.WriteLine("'Số phiếu giao nhận','Loại phiếu','Số đơn hàng','Nhà cung cấp','Mã vật tư','Tên vật tư (Việt)','Tên vật tư (Anh)','ĐVT','Số lượng','Tiền tệ đặt hàng','Đơn giá đặt hàng','Ngày giao thực tế','Ký hiệu hóa đơn','Số hóa đơn','Ngày phát hành','Tiền tệ hóa đơn','Đơn giá hóa đơn','Số phiếu yêu cầu','Bộ phận yêu cầu','Người lập phiếu yêu cầu','Người lập đơn hàng','Đơn giá đặt hàng quy đổi','Đơn giá hóa đơn quy đổi','Lý do lỗi'")
+                swWriter = New IO.StreamWriter(dlgSave.FileName, False, New System.Text.UnicodeEncoding())
+                swWriter.WriteLine("'Số phiếu giao nhận','Loại phiếu','Số đơn hàng','Nhà cung cấp','Mã vật tư','Tên vật tư (Việt)','Tên vật tư (Anh)','ĐVT','Số lượng','Tiền tệ đặt hàng','Đơn giá đặt hàng','Ngày giao thực tế','Ký hiệu hóa đơn','Số hóa đơn','Ngày phát hành','Tiền tệ hóa đơn','Đơn giá hóa đơn','Số phiếu yêu cầu','Bộ phận yêu cầu','Người lập phiếu yêu cầu','Người lập đơn hàng','Đơn giá đặt hàng quy đổi','Đơn giá hóa đơn quy đổi','Lý do lỗi'")
 
                 ' Exports only the current user's rows marked invalid (valid_flg 'N'). Quotes in
                 ' the user name are doubled so it fits inside the SQL literal.
@@ -34,9 +34,9 @@ Partial Public Module modPC_PACK
                 While drwResult.Read = True
                     ' Every field is wrapped in single quotes, in the same column order as the
                     ' header line above.
-                    swReader.WriteLine("'" & drwResult("RN_NO") & "','" & drwResult("RN_TYPE") & "','" & drwResult("PO_NO") & "','" & drwResult("SPLR_CODE") & "','" & drwResult("ITEM_CODE") & "','" & drwResult("ITEM_NAME_V") & "','" & drwResult("ITEM_NAME_E") & "','" & drwResult("UOM_CODE") & "','" & drwResult("QTY") & "','" & drwResult("CUR_CODE_RN") & "','" & drwResult("PRICE_RN") & "','" & drwResult("ACT_DLV_DAT") & "','" & drwResult("INV_SN") & "','" & drwResult("INV_NO") & "','" & drwResult("ISS_DAT") & "','" & drwResult("CUR_CODE_INV") & "','" & drwResult("PRICE_INV") & "','" & drwResult("PR_NO") & "','" & drwResult("RQST_SEC") & "','" & drwResult("RQST_OPTR") & "','" & drwResult("CVSN_OPTR") & "','" & drwResult("PRICE_RN_CTB") & "','" & drwResult("PRICE_INV_CTB") & "','" & drwResult("REASON") & "'")
+                    swWriter.WriteLine("'" & drwResult("RN_NO") & "','" & drwResult("RN_TYPE") & "','" & drwResult("PO_NO") & "','" & drwResult("SPLR_CODE") & "','" & drwResult("ITEM_CODE") & "','" & drwResult("ITEM_NAME_V") & "','" & drwResult("ITEM_NAME_E") & "','" & drwResult("UOM_CODE") & "','" & drwResult("QTY") & "','" & drwResult("CUR_CODE_RN") & "','" & drwResult("PRICE_RN") & "','" & drwResult("ACT_DLV_DAT") & "','" & drwResult("INV_SN") & "','" & drwResult("INV_NO") & "','" & drwResult("ISS_DAT") & "','" & drwResult("CUR_CODE_INV") & "','" & drwResult("PRICE_INV") & "','" & drwResult("PR_NO") & "','" & drwResult("RQST_SEC") & "','" & drwResult("RQST_OPTR") & "','" & drwResult("CVSN_OPTR") & "','" & drwResult("PRICE_RN_CTB") & "','" & drwResult("PRICE_INV_CTB") & "','" & drwResult("REASON") & "'")
                 End While
-                swReader.Close()
+                swWriter.Close()
                 drwResult.Close()
                 drwResult = Nothing
             End If
@@ -44,11 +44,11 @@ Partial Public Module modPC_PACK
         Catch ex As Exception
             ' Errors are only shown to the user; the sub then returns normally.
             If Not IsNothing(drwResult) Then drwResult.Close()
-            If Not IsNothing(swReader) Then swReader.Close()
+            If Not IsNothing(swWriter) Then swWriter.Close()
             MsgBox(ex.ToString, MsgBoxStyle.Critical, strMsgBox_ErrorMsg)
         End Try
 
-        swReader = Nothing
+        swWriter = Nothing
         dlgSave = Nothing
     End Sub
 
@@ -154,9 +154,7 @@ Partial Public Module modPC_PACK
     ''' input throws.
     ''' </summary>
     Function CorrectSQLInjection(ByVal input As String) As String
-        Dim result = input.Replace("'", "''")
-
-        Return result
+        Return input.Replace("'", "''")
     End Function
     Function GetNoOfProject() As Integer
         Dim rs As OracleClient.OracleDataReader
